@@ -235,9 +235,9 @@ Namespace Global.System.Data.OleDb
     End Class
 
     ''' <summary>
-    ''' Jet's Left(string, length), which SQLite lacks.
+    ''' Jet's Left(string, length), which SQLite lacks (and whose LEFT is a keyword there).
     ''' </summary>
-    <SqliteFunction(Name:="LEFT", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    <SqliteFunction(Name:="JetLeft", Arguments:=2, FuncType:=FunctionType.Scalar)>
     Public Class JetLeft
         Inherits SqliteFunction
 
@@ -279,6 +279,7 @@ Namespace Global.System.Data.OleDb
             For n As Integer = 0 To parts.Length - 1 Step 2
                 Dim p As String = parts(n)
                 p = Regex.Replace(p, "#([^#]+)#", Function(m) "'" & CDate(m.Groups(1).Value).ToString("yyyy-MM-dd HH:mm:ss") & "'")
+                p = Regex.Replace(p, "\bLeft\s*\(", "JetLeft(", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\bTrue\b", "-1", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\bFalse\b", "0", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\?", Function(m)
@@ -290,6 +291,8 @@ Namespace Global.System.Data.OleDb
             s = String.Join("", parts)
 
             s = Regex.Replace(s, "^DELETE\s+\*\s+FROM", "DELETE FROM", RegexOptions.IgnoreCase)
+            ' A Yes/No field is never Null in Jet: an added one is False in every row.
+            s = Regex.Replace(s, "^(ALTER\s+TABLE\s+\w+\s+ADD\s+\w+\s+YesNo)$", "$1 DEFAULT 0", RegexOptions.IgnoreCase)
 
             ' UPDATE a INNER JOIN b ON cond SET b.x = v WHERE w  ->  UPDATE b SET x = v FROM a WHERE cond AND w
             Dim j As Match = Regex.Match(s, "^UPDATE\s+(\w+)\s+INNER\s+JOIN\s+(\w+)\s+ON\s+(.+?)\s+SET\s+(.+?)(?:\s+WHERE\s+(.+?))?\s*;?\s*$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
