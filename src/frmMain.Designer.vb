@@ -19,6 +19,7 @@ Partial Class frmMain
         Me.MainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
         Me.mnuFile = New System.Windows.Forms.MenuItem()
         Me.mnuSetup = New System.Windows.Forms.MenuItem()
+        Me.mnuRegister = New System.Windows.Forms.MenuItem()
         Me.mnuExit = New System.Windows.Forms.MenuItem()
         Me.mnuLogbook = New System.Windows.Forms.MenuItem()
         Me.mnuCommanders = New System.Windows.Forms.MenuItem()
@@ -32,7 +33,7 @@ Partial Class frmMain
         'mnuFile
         '
         Me.mnuFile.Index = 0
-        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuSetup, Me.mnuExit})
+        Me.mnuFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuSetup, Me.mnuRegister, Me.mnuExit})
         Me.mnuFile.Text = "&File"
         '
         'mnuSetup
@@ -40,9 +41,14 @@ Partial Class frmMain
         Me.mnuSetup.Index = 0
         Me.mnuSetup.Text = "&Setup"
         '
+        'mnuRegister
+        '
+        Me.mnuRegister.Index = 1
+        Me.mnuRegister.Text = "&Register"
+        '
         'mnuExit
         '
-        Me.mnuExit.Index = 1
+        Me.mnuExit.Index = 2
         Me.mnuExit.Text = "E&xit"
         '
         'mnuLogbook
@@ -79,6 +85,7 @@ Partial Class frmMain
     Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
     Friend WithEvents mnuFile As System.Windows.Forms.MenuItem
     Friend WithEvents mnuSetup As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuRegister As System.Windows.Forms.MenuItem
     Friend WithEvents mnuExit As System.Windows.Forms.MenuItem
     Friend WithEvents mnuLogbook As System.Windows.Forms.MenuItem
     Friend WithEvents mnuCommanders As System.Windows.Forms.MenuItem

@@ -23,6 +23,11 @@ Public Class frmMain
         frmS.ShowDialog()
     End Sub
 
+    Private Sub mnuRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRegister.Click
+        Dim frmR As New frmRegister()
+        frmR.ShowDialog()
+    End Sub
+
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
