@@ -9,6 +9,8 @@ Imports System.Reflection
 ''' </summary>
 Public Module Support
 
+    Private intDepth As Integer
+
     ''' <summary>
     ''' Puts a copy of the built eLogbook61.mdb beside the running program (the test runner is
     ''' copied beside the tests) and starts on it.
@@ -37,7 +39,11 @@ Public Module Support
         Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form)())
         Dim seen As New HashSet(Of Form)
         Dim tmr As New Timer With {.Interval = 150}
+        ' Only the innermost Modal answers.
+        intDepth += 1
+        Dim intLevel As Integer = intDepth
         AddHandler tmr.Tick, Sub()
+                                 If intLevel <> intDepth Then Exit Sub
                                  For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
                                      If before.Contains(f) OrElse Not f.Modal OrElse Not f.IsHandleCreated OrElse seen.Contains(f) Then Continue For
                                      seen.Add(f)
@@ -62,6 +68,7 @@ Public Module Support
         Try
             action()
         Finally
+            intDepth -= 1
             tmr.Stop()
             tmr.Dispose()
         End Try
