@@ -176,7 +176,8 @@ Partial Public Class frmLogbook
             sql = Nothing
             sql = "SELECT Max(tblLogtxt.datDate) AS MaxOfdatDate  FROM(tblLogtxt) ORDER BY Max(tblLogtxt.datDate)"
             cmd = New OleDbCommand(sql, cn)
-            dteLast = cmd.ExecuteScalar().ToString
+            ' An empty log has no latest date (Null), so today stays.
+            dteLast = IIf(IsDBNull(cmd.ExecuteScalar()), Today, cmd.ExecuteScalar().ToString)
             m_picker.Value = dteLast
             txtDate.Text = m_picker.Value.ToString("dd MMM yyyy")
             cmd = Nothing
@@ -251,8 +252,8 @@ L1:
             If Microsoft.VisualBasic.Left(strChr, 1) = " " Then I = intLen
             If Microsoft.VisualBasic.Left(strChr, 1) = ":" Then I = intLen
         Next
-        ' Drops the leading separator character.
-        strNewRoute = Microsoft.VisualBasic.Right(strChr, Len(strChr) - 1)
+        ' Drops the leading separator character; a route without one is kept whole.
+        strNewRoute = Mid(strChr, IIf(InStr("- :", Microsoft.VisualBasic.Left(strChr, 1)) > 0, 2, 1))
 
         Return strNewRoute
     End Function
@@ -567,8 +568,8 @@ L1:
             If iDayLDg > 0 Then txtDayLdg.Text = iDayLDg
             If iNightLdg > 0 Then txtNightLdg.Text = iNightLdg
             If iInst > 0 Then txtApproaches.Text = iInst
-            dblDay = Math.Round(Nzz(dtrLoglist("dblDayflt")), 1)
-            dblNight = Math.Round(Nzz(dtrLoglist("dblNightFlt")), 1)
+            dblDay = Math.Round(Nzz(dtrLoglist("dblDayflt")), 2)
+            dblNight = Math.Round(Nzz(dtrLoglist("dblNightFlt")), 2)
             If dblDay > 0 Then txtDay.Text = IBstr(dblDay)
             If dblNight > 0 Then txtNight.Text = IBstr(dblNight)
 
@@ -854,9 +855,11 @@ L1:
         ' registration is needed first.
         If cmbReg.Text = Nothing Then
             MsgBox("You must first select a registration.", MsgBoxStyle.Critical, "Invalid data")
-            ' Raised before clearing so the change event caused by the clear returns early.
+            ' Raised before clearing so the change event caused by the clear returns early,
+            ' and lowered after it so the next choice is checked again.
             NOCHECK = True
             cmbCapacity.Text = Nothing
+            NOCHECK = False
             Exit Sub
         End If
 

@@ -24,6 +24,8 @@ Partial Class frmMain
         Me.mnuCommanders = New System.Windows.Forms.MenuItem()
         Me.mnuCoPilots = New System.Windows.Forms.MenuItem()
         Me.mnuBIF = New System.Windows.Forms.MenuItem()
+        Me.mnuLogEntries = New System.Windows.Forms.MenuItem()
+        Me.mnuAircraft = New System.Windows.Forms.MenuItem()
         '
         'MainMenu1
         '
@@ -48,7 +50,7 @@ Partial Class frmMain
         'mnuLogbook
         '
         Me.mnuLogbook.Index = 1
-        Me.mnuLogbook.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuCommanders, Me.mnuCoPilots, Me.mnuBIF})
+        Me.mnuLogbook.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuCommanders, Me.mnuCoPilots, Me.mnuBIF, Me.mnuLogEntries, Me.mnuAircraft})
         Me.mnuLogbook.Text = "&Logbook"
         '
         'mnuCommanders
@@ -65,6 +67,16 @@ Partial Class frmMain
         '
         Me.mnuBIF.Index = 2
         Me.mnuBIF.Text = "&Brought-forward hours"
+        '
+        'mnuLogEntries
+        '
+        Me.mnuLogEntries.Index = 3
+        Me.mnuLogEntries.Text = "&Logbook entries"
+        '
+        'mnuAircraft
+        '
+        Me.mnuAircraft.Index = 4
+        Me.mnuAircraft.Text = "&Aircraft"
         '
         'frmMain
         '
@@ -84,4 +96,6 @@ Partial Class frmMain
     Friend WithEvents mnuCommanders As System.Windows.Forms.MenuItem
     Friend WithEvents mnuCoPilots As System.Windows.Forms.MenuItem
     Friend WithEvents mnuBIF As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuLogEntries As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuAircraft As System.Windows.Forms.MenuItem
 End Class

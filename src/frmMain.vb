@@ -18,6 +18,16 @@ Public Class frmMain
         frmB.ShowDialog()
     End Sub
 
+    Private Sub mnuLogEntries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogEntries.Click
+        Dim frmLog As New frmLogbook()
+        frmLog.ShowDialog()
+    End Sub
+
+    Private Sub mnuAircraft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAircraft.Click
+        Dim frmAcft As New frmAircraft()
+        frmAcft.ShowDialog()
+    End Sub
+
     Private Sub mnuSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetup.Click
         Dim frmS As New frmSetup()
         frmS.ShowDialog()

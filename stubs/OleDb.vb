@@ -156,6 +156,7 @@ Namespace Global.System.Data.OleDb
         Implements IDisposable
 
         Private ReadOnly rdr As SqliteDataReader
+        Private blnRow As Boolean
 
         Friend Sub New(ByVal reader As SqliteDataReader)
             rdr = reader
@@ -163,15 +164,23 @@ Namespace Global.System.Data.OleDb
 
         Default Public ReadOnly Property Item(ByVal strName As String) As Object
             Get
-                Return rdr(strName)
+                Return rdr(Current(rdr.GetOrdinal(strName)))
             End Get
         End Property
 
         Default Public ReadOnly Property Item(ByVal intIndex As Integer) As Object
             Get
-                Return rdr(intIndex)
+                Return rdr(Current(intIndex))
             End Get
         End Property
+
+        ''' <summary>
+        ''' Like Jet, a field is read only on a row that Read found.
+        ''' </summary>
+        Private Function Current(ByVal intIndex As Integer) As Integer
+            If Not blnRow Then Throw New InvalidOperationException("No data exists for the row/column.")
+            Return intIndex
+        End Function
 
         Public ReadOnly Property FieldCount As Integer
             Get
@@ -180,7 +189,8 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Function Read() As Boolean
-            Return rdr.Read()
+            blnRow = rdr.Read()
+            Return blnRow
         End Function
 
         Public Sub Close()
