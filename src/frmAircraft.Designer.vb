@@ -84,7 +84,7 @@ Partial Class frmAircraft
         Me.lstview.MultiSelect = False
         Me.lstview.Name = "lstview"
         Me.lstview.Size = New System.Drawing.Size(233, 298)
-        Me.lstview.TabIndex = 0
+        Me.lstview.TabIndex = 10
         Me.lstview.UseCompatibleStateImageBehavior = False
         Me.lstview.View = System.Windows.Forms.View.Details
         '

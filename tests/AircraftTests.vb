@@ -7,21 +7,21 @@ Public Class AircraftTests
     <Fact>
     Public Sub AircraftAddedFromTheLogbookIsOfferedForItsEntries()
         StartProgram()
-        Dim messages As New List(Of String)
         Dim offered() As String = Nothing
-        LogbookTests.Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
+        Dim messages As List(Of String) = LogbookTests.Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
-                LogbookTests.Opened(Of frmAircraft)(AddressOf log.btnReg.PerformClick,
-                      Sub(acft)
-                          acft.txtReg.Text = "ZS-ABC"
-                          acft.txtType.Text = "C172"
-                          acft.cmbClass.SelectedItem = "Landplane"
-                          messages.AddRange(Modal(Sub() Click(acft.ToolBar1, acft.btnSave)))
-                          acft.txtReg.Text = "ZS-OLD"
-                          acft.chkArchive.Checked = True
-                          messages.AddRange(Modal(Sub() Click(acft.ToolBar1, acft.btnSave)))
-                      End Sub)
+                log.btnReg.PerformClick()
                 offered = log.cmbReg.Items.Cast(Of String)().ToArray()
+            End Sub,
+            Sub(f)
+                Dim acft As frmAircraft = f
+                acft.txtReg.Text = "ZS-ABC"
+                acft.txtType.Text = "C172"
+                acft.cmbClass.SelectedItem = "Landplane"
+                Click(acft.ToolBar1, acft.btnSave)
+                acft.txtReg.Text = "ZS-OLD"
+                acft.chkArchive.Checked = True
+                Click(acft.ToolBar1, acft.btnSave)
             End Sub)
         Assert.Equal({"Aircraft details updated.", "Aircraft details updated."}, messages)
         Assert.Equal({"ZS-ABC"}, offered)
@@ -31,21 +31,22 @@ Public Class AircraftTests
     <Fact>
     Public Sub DuplicateRegistrationIsRefused()
         StartProgram()
-        Dim messages As New List(Of String)
-        LogbookTests.Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
+        Dim regs() As String = Nothing
+        Dim messages As List(Of String) = LogbookTests.Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
             Sub(acft)
                 For Each strReg As String In {"ZS-ABC", "ZS-XYZ", "zs-abc"}
                     Click(acft.ToolBar1, acft.btnAddNew)
                     acft.txtReg.Text = strReg
-                    messages.AddRange(Modal(Sub() Click(acft.ToolBar1, acft.btnSave)))
+                    Click(acft.ToolBar1, acft.btnSave)
                 Next
                 acft.lstview.Items(1).Selected = True
                 acft.txtReg.Text = "ZS-ABC"
-                messages.AddRange(Modal(Sub() Click(acft.ToolBar1, acft.btnSave)))
+                Click(acft.ToolBar1, acft.btnSave)
                 acft.txtReg.Text = "ZS-NEW"
-                messages.AddRange(Modal(Sub() Click(acft.ToolBar1, acft.btnSave)))
-                Assert.Equal({"ZS-ABC", "ZS-NEW"}, Listed(acft.lstview))
+                Click(acft.ToolBar1, acft.btnSave)
+                regs = Listed(acft.lstview)
             End Sub)
+        Assert.Equal({"ZS-ABC", "ZS-NEW"}, regs)
         Assert.Equal({"Aircraft details updated.", "Aircraft details updated.", "Aircraft zs-abc is already registered.",
                       "Aircraft ZS-ABC is already registered.", "Aircraft details updated."}, messages)
     End Sub
@@ -57,8 +58,7 @@ Public Class AircraftTests
         Dim visible() As String = Nothing
         Dim all() As String = Nothing
         Dim multi As Boolean
-        Dim messages As New List(Of String)
-        LogbookTests.Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
+        Dim messages As List(Of String) = LogbookTests.Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
             Sub(acft)
                 visible = Listed(acft.lstview)
                 acft.btnFilter.Pushed = False
@@ -66,7 +66,7 @@ Public Class AircraftTests
                 all = Listed(acft.lstview)
                 acft.lstview.Items(0).Selected = True
                 multi = acft.chkMulti.Checked
-                messages.AddRange(Modal(Sub() Click(acft.ToolBar1, acft.btnDeleteRecord)))
+                Click(acft.ToolBar1, acft.btnDeleteRecord)
             End Sub)
         Assert.Empty(visible)
         Assert.Equal({"ZS-OLD"}, all)

@@ -1,19 +1,22 @@
 Public Class LogbookTests
 
     ''' <summary>
-    ''' Clicks a menu entry or button and plays the user with drive in the window it opens, which is
-    ''' then closed and disposed (a window left to the finalizer fails there under Mono). Message
-    ''' boxes shown inside drive need their own Modal.
+    ''' Runs open (a menu entry's or a button's click) and plays the user in each window it opens:
+    ''' drive in the T window, other in a window that one opens. Each is then closed, and disposed
+    ''' (Mono's finalizer fails on a dialog left closed). Drive runs after Modal's timer tick, so
+    ''' that timer answers drive's message boxes too; they are returned.
     ''' </summary>
-    Friend Shared Function Opened(Of T As Form)(ByVal open As Action, ByVal drive As Action(Of T)) As List(Of String)
-        Dim frm As Form = Nothing
+    Friend Shared Function Opened(Of T As Form)(ByVal open As Action, ByVal drive As Action(Of T), Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
+        Dim forms As New List(Of Form)
         Dim messages As List(Of String) = Modal(open, Nothing,
                                                 Sub(f)
-                                                    frm = f
-                                                    drive(DirectCast(f, T))
-                                                    f.Close()
+                                                    forms.Add(f)
+                                                    f.BeginInvoke(Sub()
+                                                                      If TypeOf f Is T Then drive(f) Else other(f)
+                                                                      f.Close()
+                                                                  End Sub)
                                                 End Sub)
-        frm.Dispose()
+        forms.ForEach(Sub(f) f.Dispose())
         Return messages
     End Function
 
@@ -29,25 +32,24 @@ Public Class LogbookTests
     Public Sub EntryIsAddedEditedAndDeletedThroughTheToolbar()
         StartProgram()
         Aircraft("ZS-SEA", False)
-        Dim messages As New List(Of String)
         Dim summaries As New List(Of String)
-        Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
+        Dim messages As List(Of String) = Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
                 Click(log.ToolBar1, log.btnAddNew)
                 log.cmbReg.SelectedItem = "ZS-SEA"
                 log.cmbCapacity.SelectedItem = "P1"
                 log.txtRoute.Text = "FAGC-FALA"
                 log.txtDay.Text = "1.5"
-                messages.AddRange(Modal(Sub() Click(log.ToolBar1, log.btnSaveR)))
+                Click(log.ToolBar1, log.btnSaveR)
                 summaries.Add(log.lblSummary.Text)
                 log.tbCntrl.SelectedIndex = 1
                 log.lstView.Items(0).Selected = True
                 log.txtNight.Text = "0.7"
-                messages.AddRange(Modal(Sub() Click(log.ToolBar1, log.btnSaveR)))
+                Click(log.ToolBar1, log.btnSaveR)
                 summaries.Add(log.lblSummary.Text)
                 log.tbCntrl.SelectedIndex = 1
                 log.lstView.Items(0).Selected = True
-                messages.AddRange(Modal(Sub() Click(log.ToolBar1, log.btnDel)))
+                Click(log.ToolBar1, log.btnDel)
                 summaries.Add(log.lblSummary.Text)
             End Sub)
         Assert.Equal({"Logbook entry updated succesfully.", "Logbook entry updated succesfully.", "eLogbook entry deleted"}, messages)
@@ -79,20 +81,19 @@ Public Class LogbookTests
         StartProgram()
         Aircraft("ZS-MEA", True)
         Aircraft("ZS-SEA", False)
-        Dim messages As New List(Of String)
         Dim seats As New List(Of String)
-        Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
+        Dim messages As List(Of String) = Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
-                messages.AddRange(Modal(Sub() log.cmbCapacity.SelectedItem = "P1"))
+                log.cmbCapacity.SelectedItem = "P1"
                 log.cmbReg.SelectedItem = "ZS-SEA"
-                messages.AddRange(Modal(Sub() log.cmbCapacity.SelectedItem = "P3"))
+                log.cmbCapacity.SelectedItem = "P3"
                 seats.Add(log.cmbCapacity.Text)
                 log.cmbReg.SelectedItem = "ZS-MEA"
                 log.cmbCapacity.SelectedItem = "P1"
                 seats.Add(log.cmbCommander.Text & "/" & log.cmbCoP.Text)
                 log.cmbCapacity.SelectedItem = "P2"
                 seats.Add(log.cmbCommander.Text & "/" & log.cmbCoP.Text)
-                messages.AddRange(Modal(Sub() log.cmbReg.SelectedItem = "ZS-SEA"))
+                log.cmbReg.SelectedItem = "ZS-SEA"
                 seats.Add(log.cmbCapacity.Text & "/" & log.cmbCoP.Text)
             End Sub)
         Assert.Equal({"You must first select a registration.", "You cannot be P3 on a single engine aircraft.", "This is a single engine aircraft and cannot be P2 or P3."}, messages)
@@ -105,10 +106,9 @@ Public Class LogbookTests
         Entry("10 Mar 2020", "ZS-SEA", "P1", "A-B", "1")
         Entry("11 Mar 2020", "ZS-SEA", "P1", "B-C", "Null")
         Dim listed As New List(Of String)
-        Dim messages As List(Of String) = Nothing
-        Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
+        Dim messages As List(Of String) = Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
-                messages = Modal(Sub() Click(log.ToolBar1, log.btnVerify))
+                Click(log.ToolBar1, log.btnVerify)
                 listed.AddRange(log.lstView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
                 listed.Add(log.tbCntrl.SelectedTab.Text)
             End Sub)
@@ -129,7 +129,7 @@ Public Class LogbookTests
                 Click(log.ToolBar1, log.btnAddNew)
                 filled.Add(String.Join("/", log.txtDate.Text, log.cmbReg.Text, log.cmbCapacity.Text, log.cmbCommander.Text, log.txtRoute.Text))
                 log.txtDay.Text = "1.0"
-                Modal(Sub() Click(log.ToolBar1, log.btnSaveR))
+                Click(log.ToolBar1, log.btnSaveR)
                 filled.Add(log.txtRoute.Text)
             End Sub)
         Assert.Equal({"12 Mar 2020/ZS-SEA/Dual/Bob/FAGM", "FAGM"}, filled)
@@ -157,7 +157,7 @@ Public Class LogbookTests
                 log.cmbCapacity.SelectedItem = "P1"
                 log.txtDay.Text = "1:30"
                 log.txtNight.Text = "0:45"
-                Modal(Sub() Click(log.ToolBar1, log.btnSaveR))
+                Click(log.ToolBar1, log.btnSaveR)
                 log.btnLast.PerformClick()
                 shown = log.txtDay.Text & " " & log.txtNight.Text
             End Sub)
