@@ -345,7 +345,7 @@ L1:     MsgBox(Err.Description)
         If dblTime2 > 0 Then intRowCount = intRowCount + 1
 
         ' A zero grand total reports no entries even when rows exist whose flight time is Null.
-        If dblTime = 0 Then
+        If dblTime = 0 And Not blnNumber Then
             Return ("eLogbook - No Entries / 0.0 Hours")
         End If
 

@@ -785,6 +785,53 @@ Err_Handler:
         Return mytable
     End Function
 
+    ''' <summary>
+    ''' Runs a report as the Reports menu does: the date range from frmPrintDates (a career summary
+    ''' instead starts in 1926 and ends today), the aircraft classes from frmAcftClass, then the
+    ''' report data shown in frmReports. strReport is "Logbook", "Period" or "Career". Cancel in
+    ''' either dialog shows no report.
+    ''' </summary>
+    Sub QueryReport(ByVal strReport As String)
+        Dim strStart As String = "1 Jan 1926"
+        Dim strEnd As String = Today.ToString("dd MMM yyyy")
+        If strReport <> "Career" Then
+            Dim frmDates As New frmPrintDates()
+            frmDates.ShowDialog()
+            ' Cancel empties both dates.
+            If Len(frmDates.datFrom.Text) = 0 Then Exit Sub
+            strStart = frmDates.datFrom.Text
+            strEnd = frmDates.datTo.Text
+        End If
+
+        Dim frmClass As New frmAcftClass()
+        frmClass.ShowDialog()
+        If frmClass.lblStatus.Text <> "Submit" Then Exit Sub
+
+        ' The chosen classes filter the entries through tblAircraft and the brought-forward hours
+        ' through tblBIF. With none chosen nothing is filtered.
+        Dim strClasses As String = ""
+        For Each chk As CheckBox In New CheckBox() {frmClass.chkLandplane, frmClass.chkHelicopter, frmClass.chkSimulator, frmClass.chkMicrolight, frmClass.chkGyro, frmClass.chkSeaplane}
+            If chk.Checked Then strClasses &= ", '" & chk.Text & "'"
+        Next
+        Dim strWhere() As String = {"", ""}
+        If Len(strClasses) > 0 Then
+            strWhere(0) = " AND tblAircraft.strClass IN (" & Mid(strClasses, 3) & ")"
+            strWhere(1) = " WHERE tblBIF.strClass IN (" & Mid(strClasses, 3) & ")"
+        End If
+
+        Dim ds As DataSet
+        If strReport = "Logbook" Then
+            ds = eLogbookReport(strStart, strEnd, strWhere)
+        Else
+            ds = PeriodSummaryReport(strStart, strEnd, strWhere)
+            strReport = "Period"
+        End If
+        ' Nothing after an error the report function has shown.
+        If ds Is Nothing Then Exit Sub
+        Dim frmR As New frmReports(ds, strReport)
+        frmR.ShowDialog()
+    End Sub
+
     Sub ExportReport(ByVal strFilename As String)
         On Error GoTo Err_Handler
 

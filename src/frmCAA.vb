@@ -474,7 +474,7 @@ ErrorHandler:
         cmd = Nothing
 
         'FSTD six month
-        sql = "SELECT Sum(tblLogtxt.dblSim) AS SumOfdblSim FROM(tblLogtxt) WHERE (((tblLogtxt.datDate)>#" & strYear & "# And (tblLogtxt.datDate)<=#" & strDate & "#) AND ((tblLogtxt.strCapacity)='Picus'));"
+        sql = "SELECT Sum(tblLogtxt.dblSim) AS SumOfdblSim FROM(tblLogtxt) WHERE (((tblLogtxt.datDate)>#" & strYear & "# And (tblLogtxt.datDate)<=#" & strDate & "#));"
         cmd = New OleDbCommand(sql, cn)
         rst = cmd.ExecuteReader
         rst.Read()

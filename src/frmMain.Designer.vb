@@ -24,10 +24,17 @@ Partial Class frmMain
         Me.mnuCommanders = New System.Windows.Forms.MenuItem()
         Me.mnuCoPilots = New System.Windows.Forms.MenuItem()
         Me.mnuBIF = New System.Windows.Forms.MenuItem()
+        Me.mnuReports = New System.Windows.Forms.MenuItem()
+        Me.mnuLogbookReport = New System.Windows.Forms.MenuItem()
+        Me.mnuPeriod = New System.Windows.Forms.MenuItem()
+        Me.mnuCareer = New System.Windows.Forms.MenuItem()
+        Me.mnuCAA = New System.Windows.Forms.MenuItem()
+        Me.mnuCAApage2 = New System.Windows.Forms.MenuItem()
+        Me.mnuEndorsement = New System.Windows.Forms.MenuItem()
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuLogbook})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuLogbook, Me.mnuReports})
         '
         'mnuFile
         '
@@ -66,6 +73,42 @@ Partial Class frmMain
         Me.mnuBIF.Index = 2
         Me.mnuBIF.Text = "&Brought-forward hours"
         '
+        'mnuReports
+        '
+        Me.mnuReports.Index = 2
+        Me.mnuReports.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuLogbookReport, Me.mnuPeriod, Me.mnuCareer, Me.mnuCAA, Me.mnuCAApage2, Me.mnuEndorsement})
+        Me.mnuReports.Text = "&Reports"
+        '
+        'mnuLogbookReport
+        '
+        Me.mnuLogbookReport.Index = 0
+        Me.mnuLogbookReport.Text = "Logbook &printout"
+        '
+        'mnuPeriod
+        '
+        Me.mnuPeriod.Index = 1
+        Me.mnuPeriod.Text = "&Period summary"
+        '
+        'mnuCareer
+        '
+        Me.mnuCareer.Index = 2
+        Me.mnuCareer.Text = "&Career summary"
+        '
+        'mnuCAA
+        '
+        Me.mnuCAA.Index = 3
+        Me.mnuCAA.Text = "&Licence renewal"
+        '
+        'mnuCAApage2
+        '
+        Me.mnuCAApage2.Index = 4
+        Me.mnuCAApage2.Text = "Renewal page &2"
+        '
+        'mnuEndorsement
+        '
+        Me.mnuEndorsement.Index = 5
+        Me.mnuEndorsement.Text = "&Endorsements"
+        '
         'frmMain
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
@@ -84,4 +127,11 @@ Partial Class frmMain
     Friend WithEvents mnuCommanders As System.Windows.Forms.MenuItem
     Friend WithEvents mnuCoPilots As System.Windows.Forms.MenuItem
     Friend WithEvents mnuBIF As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuReports As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuLogbookReport As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuPeriod As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCareer As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCAA As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuCAApage2 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuEndorsement As System.Windows.Forms.MenuItem
 End Class

@@ -26,4 +26,30 @@ Public Class frmMain
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
+    Private Sub mnuLogbookReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogbookReport.Click
+        QueryReport("Logbook")
+    End Sub
+
+    Private Sub mnuPeriod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPeriod.Click
+        QueryReport("Period")
+    End Sub
+
+    Private Sub mnuCareer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCareer.Click
+        QueryReport("Career")
+    End Sub
+
+    Private Sub mnuCAA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCAA.Click
+        Dim frmC As New frmCAA()
+        frmC.ShowDialog()
+    End Sub
+
+    Private Sub mnuCAApage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCAApage2.Click
+        Dim frmR As New frmReports(Nothing, "CAArenewal_2")
+        frmR.ShowDialog()
+    End Sub
+
+    Private Sub mnuEndorsement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEndorsement.Click
+        Dim frmR As New frmReports(Nothing, "Endorsement")
+        frmR.ShowDialog()
+    End Sub
 End Class

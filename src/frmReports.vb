@@ -350,8 +350,12 @@ ErrorHandler:
                     rptPeriod.SetDataSource(dbset.Tables("tblPeriod"))
                     rptPeriod.ExportToDisk(crExportType, strPath)
                 End If
-            ElseIf strReport = "CAArenewal" Then
+            ElseIf strReport = "CAArenewal.1" Then
                 Dim rptCaa As New rptLicence
+                rptCaa.SetDataSource(dbset.Tables("tblCAA"))
+                rptCaa.ExportToDisk(crExportType, strPath)
+            ElseIf strReport = "CAArenewal.2" Then
+                Dim rptCaa As New rptLicence22
                 rptCaa.SetDataSource(dbset.Tables("tblCAA"))
                 rptCaa.ExportToDisk(crExportType, strPath)
             End If

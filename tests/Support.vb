@@ -39,7 +39,7 @@ Public Module Support
         Dim tmr As New Timer With {.Interval = 150}
         AddHandler tmr.Tick, Sub()
                                  For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                     If before.Contains(f) OrElse Not f.Modal OrElse seen.Contains(f) Then Continue For
+                                     If before.Contains(f) OrElse Not f.Modal OrElse Not f.IsHandleCreated OrElse seen.Contains(f) Then Continue For
                                      seen.Add(f)
                                      Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                      If fld IsNot Nothing Then
@@ -47,7 +47,12 @@ Public Module Support
                                          messages.Add(strText)
                                          f.DialogResult = If(answer Is Nothing, DialogResult.OK, answer(strText))
                                      ElseIf onDialog IsNot Nothing Then
-                                         onDialog(f)
+                                         Dim dlg As Form = f
+                                         Try
+                                             f.BeginInvoke(Sub() onDialog(dlg))
+                                         Catch ex As InvalidOperationException
+                                             seen.Remove(f)
+                                         End Try
                                      Else
                                          f.Close()
                                      End If
@@ -60,6 +65,24 @@ Public Module Support
             tmr.Stop()
             tmr.Dispose()
         End Try
+        Return messages
+    End Function
+
+    ''' <summary>
+    ''' Clicks a main-menu entry and, in the window it opens, plays the user with drive, then closes
+    ''' that window. Returns the message boxes shown meanwhile.
+    ''' </summary>
+    Public Function FromMenu(Of T As Form)(ByVal item As MenuItem, ByVal drive As Action(Of T), Optional ByVal answer As Func(Of String, DialogResult) = Nothing) As List(Of String)
+        Dim opened As Form = Nothing
+        Dim messages As List(Of String) = Modal(Sub() item.PerformClick(), answer,
+                                                Sub(f)
+                                                    opened = f
+                                                    drive(DirectCast(f, T))
+                                                    f.Close()
+                                                End Sub)
+        ' Disposed here: Mono's finalizer can fail on a closed dialog's fonts.
+        Assert.NotNull(opened)
+        opened.Dispose()
         Return messages
     End Function
 End Module
