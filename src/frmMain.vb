@@ -26,6 +26,7 @@ Public Class frmMain
     Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         Me.Close()
     End Sub
+
     Private Sub mnuLogbookReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogbookReport.Click
         QueryReport("Logbook")
     End Sub

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Typed wrapper for the logbook printout layout with P3 (multi-crew third pilot) columns, rptLogbook_P3.rpt.
+''' Typed wrapper for the logbook printout layout with P3 columns, rptLogbook_P3.rpt.
 ''' </summary>
 Public Class rptLogbook_P3
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
