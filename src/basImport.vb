@@ -806,8 +806,8 @@ ReadRows:
             End If
             line = Nothing
 
-            strInsert = "INSERT INTO tblBIF (intReg, datDate, strType, strClass, blnMulti, strEngine, blnRetract, blnTailwheel, BI_P1_day_SE, BI_Dual_day_SE, BI_P1_night_SE, BI_Dual_night_SE, BI_P1_day_ME, BI_P2_day_ME, BI_P3_day_ME, BI_Dual_day_ME, BI_P1_Night_ME, BI_P2_Night_ME, BI_P3_Night_ME, BI_Dual_Night_ME, BI_Simulator, BI_IFR, BI_Instructor ) VALUES " & _
-                "(?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
+            strInsert = "INSERT INTO tblBIF (intReg, datDate, strType, strClass, blnMulti, strEngine, blnRetract, blnTailwheel, BI_P1_day_SE, BI_Dual_day_SE, BI_P1_night_SE, BI_Dual_night_SE, BI_P1_day_ME, BI_P2_day_ME, BI_P3_day_ME, BI_Dual_day_ME, BI_P1_Night_ME, BI_P2_Night_ME, BI_P3_Night_ME, BI_Dual_Night_ME, BI_Simulator, BI_IFR, BI_Instructor, BI_P2_day_SE, BI_Picus_day_SE, BI_P2_night_SE, BI_Picus_night_SE, BI_Picus_day_ME, BI_Picus_night_ME ) VALUES " & _
+                "(?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)"
 
             Try
                 Dim cmdincBIF As OleDb.OleDbCommand = New OleDb.OleDbCommand(strInsert, cn)
@@ -835,6 +835,12 @@ ReadRows:
                     .AddWithValue("@sim", BI_Simulator)
                     .AddWithValue("@ifr", BI_IFR)
                     .AddWithValue("@inst", BI_Instructor)
+                    .AddWithValue("@p2daySE", BI_P2_day_SE)
+                    .AddWithValue("@picusdaySE", BI_Picus_day_SE)
+                    .AddWithValue("@p2nightSE", BI_P2_night_SE)
+                    .AddWithValue("@picusnightSE", BI_Picus_night_SE)
+                    .AddWithValue("@picusdayME", BI_Picus_day_ME)
+                    .AddWithValue("@picusnightME", BI_Picus_night_ME)
                 End With
                 numRecs = cmdincBIF.ExecuteNonQuery()
                 cmdincBIF = Nothing

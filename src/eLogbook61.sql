@@ -59,3 +59,13 @@ CREATE TABLE tblBIF (
 
 INSERT INTO tblAdmin (intSerial, lngUnique, blnRegistered, strStartup, blnCarryDate, blnAutoFill, blnHrsMin, intSumDays)
 VALUES (1234, 0, 0, 'Blank', 0, 0, 0, 90);
+
+-- Jet keeps its links to tables of other database files here (Type 6); the stand-in follows them.
+CREATE TABLE MSysObjects (Name TEXT COLLATE NOCASE, Type INTEGER, ForeignName TEXT, Database TEXT);
+INSERT INTO MSysObjects (Name, Type, ForeignName, Database) VALUES
+  ('tblAdmin1', 6, 'tblAdmin', 'C:\Program Files\eLogbook\eLogbook.mdb'),
+  ('tblLogtxt1', 6, 'tblLogtxt', 'C:\Program Files\eLogbook\eLogbook.mdb'),
+  ('tblAircraft1', 6, 'tblAircraft', 'C:\Program Files\eLogbook\eLogbook.mdb'),
+  ('tblCommanders1', 6, 'tblCommanders', 'C:\Program Files\eLogbook\eLogbook.mdb'),
+  ('tblCoPilots1', 6, 'tblCoPilots', 'C:\Program Files\eLogbook\eLogbook.mdb'),
+  ('tblBIF1', 6, 'tblBIF', 'C:\Program Files\eLogbook\eLogbook.mdb');

@@ -24,6 +24,10 @@ Partial Class frmMain
         Me.mnuCommanders = New System.Windows.Forms.MenuItem()
         Me.mnuCoPilots = New System.Windows.Forms.MenuItem()
         Me.mnuBIF = New System.Windows.Forms.MenuItem()
+        Me.mnuData = New System.Windows.Forms.MenuItem()
+        Me.mnuBackup = New System.Windows.Forms.MenuItem()
+        Me.mnuImportTxt = New System.Windows.Forms.MenuItem()
+        Me.mnuImportMDB = New System.Windows.Forms.MenuItem()
         '
         'MainMenu1
         '
@@ -66,6 +70,15 @@ Partial Class frmMain
         Me.mnuBIF.Index = 2
         Me.mnuBIF.Text = "&Brought-forward hours"
         '
+        'mnuData
+        '
+        Me.MainMenu1.MenuItems.Add(Me.mnuData)
+        Me.mnuData.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuBackup, Me.mnuImportTxt, Me.mnuImportMDB})
+        Me.mnuData.Text = "&Data"
+        Me.mnuBackup.Text = "&Backup to eLog.txt"
+        Me.mnuImportTxt.Text = "&Import eLog.txt"
+        Me.mnuImportMDB.Text = "Import &earlier eLogbook"
+        '
         'frmMain
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
@@ -84,4 +97,8 @@ Partial Class frmMain
     Friend WithEvents mnuCommanders As System.Windows.Forms.MenuItem
     Friend WithEvents mnuCoPilots As System.Windows.Forms.MenuItem
     Friend WithEvents mnuBIF As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuData As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuBackup As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImportTxt As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImportMDB As System.Windows.Forms.MenuItem
 End Class

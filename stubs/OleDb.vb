@@ -2,8 +2,8 @@
 ' provide. Only the members that eLogbook calls are here. Every call is handed on to
 ' Mono.Data.Sqlite: the .mdb named by the connection string's Data Source is an SQLite file, and the
 ' Jet SQL of the program is translated at run time (date literals, DELETE *, qualified SET targets,
-' UPDATE ... INNER JOIN, True/False, ? parameters). Being project source, these classes win over
-' System.Data's own.
+' UPDATE ... INNER JOIN, True/False, ? parameters), and Jet's linked tables are followed into their
+' database files. Being project source, these classes win over System.Data's own.
 Imports System.Data.Common
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
@@ -23,6 +23,7 @@ Namespace Global.System.Data.OleDb
 
         Friend Inner As SqliteConnection
         Public Property ConnectionString As String
+        Private ReadOnly Attached As New Collections.Generic.Dictionary(Of String, String)
 
         Public Sub New()
         End Sub
@@ -54,7 +55,31 @@ Namespace Global.System.Data.OleDb
         Public Sub Close()
             If Inner IsNot Nothing Then Inner.Close()
             Inner = Nothing
+            Attached.Clear()
         End Sub
+
+        ''' <summary>
+        ''' Jet's linked tables (MSysObjects rows of Type 6): a linked name in the SQL becomes its
+        ''' table in the linked database file, attached when first named.
+        ''' </summary>
+        Friend Function Linked(ByVal strSql As String) As String
+            Dim links As New DataTable
+            links.Load(New SqliteCommand("SELECT Name, ForeignName, Database FROM MSysObjects WHERE Type = 6", Inner).ExecuteReader())
+            For Each r As DataRow In links.Rows
+                Dim strName As String = "\b" & r("Name") & "\b"
+                If Not Regex.IsMatch(strSql, strName, RegexOptions.IgnoreCase) Then Continue For
+                Dim strFile As String = JetSql.FilePath(r("Database"))
+                If Not IO.File.Exists(strFile) Then Throw New OleDbException("Could not find file '" & r("Database") & "'.")
+                If Not Attached.ContainsKey(strFile) Then
+                    Attached(strFile) = "link" & Attached.Count
+                    Dim cmd As New SqliteCommand("ATTACH DATABASE @file AS " & Attached(strFile), Inner)
+                    cmd.Parameters.AddWithValue("@file", strFile)
+                    cmd.ExecuteNonQuery()
+                End If
+                strSql = Regex.Replace(strSql, strName, Attached(strFile) & "." & r("ForeignName"), RegexOptions.IgnoreCase)
+            Next
+            Return strSql
+        End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
             Close()
@@ -115,11 +140,12 @@ Namespace Global.System.Data.OleDb
         ''' </summary>
         Friend Function ToSqlite() As SqliteCommand
             If Connection Is Nothing OrElse Connection.Inner Is Nothing Then Throw New InvalidOperationException("ExecuteReader: Connection property has not been initialized.")
-            Dim cmd As New SqliteCommand(JetSql.Translate(CommandText), Connection.Inner)
+            Dim cmd As New SqliteCommand(Connection.Linked(JetSql.Translate(CommandText)), Connection.Inner)
             For n As Integer = 0 To Parameters.Count - 1
                 Dim p As OleDbParameter = Parameters(n)
                 Dim objValue As Object = JetSql.Value(p.Value)
-                If p.OleDbType = OleDbType.Date AndAlso TypeOf objValue Is String Then objValue = CDate(objValue)
+                ' Jet reads text as a date for a Date/Time field; the program names those @dat...
+                If (p.OleDbType = OleDbType.Date OrElse p.ParameterName Like "@dat*") AndAlso TypeOf objValue Is String Then objValue = CDate(objValue)
                 cmd.Parameters.AddWithValue("@p" & n, objValue)
             Next
             Return cmd
@@ -197,12 +223,6 @@ Namespace Global.System.Data.OleDb
 
         Public Sub New(ByVal cmd As OleDbCommand)
             Inner = New SqliteDataAdapter(cmd.ToSqlite())
-            ' Jet keeps a Yes/No True as -1.
-            AddHandler Inner.RowUpdating, Sub(sender, e)
-                                              For Each p As SqliteParameter In e.Command.Parameters
-                                                  p.Value = JetSql.Value(p.Value)
-                                              Next
-                                          End Sub
         End Sub
 
         Public Sub New(ByVal strSql As String, ByVal cnn As OleDbConnection)
@@ -227,6 +247,13 @@ Namespace Global.System.Data.OleDb
 
         Public Sub New(ByVal da As OleDbDataAdapter)
             Inner = New SqliteCommandBuilder(da.Inner)
+            ' Jet keeps a Yes/No True as -1; added after the builder's own handler, this one sees
+            ' the command the builder has filled in.
+            AddHandler da.Inner.RowUpdating, Sub(sender, e)
+                                                 For Each p As SqliteParameter In e.Command.Parameters
+                                                     p.Value = JetSql.Value(p.Value)
+                                                 Next
+                                             End Sub
         End Sub
 
         Public Function GetInsertCommand() As SqliteCommand
