@@ -34,10 +34,14 @@ Partial Class frmMain
         Me.mnuCAA = New System.Windows.Forms.MenuItem()
         Me.mnuCAApage2 = New System.Windows.Forms.MenuItem()
         Me.mnuEndorsement = New System.Windows.Forms.MenuItem()
+        Me.mnuData = New System.Windows.Forms.MenuItem()
+        Me.mnuBackup = New System.Windows.Forms.MenuItem()
+        Me.mnuImportTxt = New System.Windows.Forms.MenuItem()
+        Me.mnuImportMDB = New System.Windows.Forms.MenuItem()
         '
         'MainMenu1
         '
-        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuLogbook, Me.mnuReports})
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFile, Me.mnuLogbook, Me.mnuReports, Me.mnuData})
         '
         'mnuFile
         '
@@ -127,6 +131,27 @@ Partial Class frmMain
         Me.mnuEndorsement.Index = 5
         Me.mnuEndorsement.Text = "&Endorsements"
         '
+        'mnuData
+        '
+        Me.mnuData.Index = 3
+        Me.mnuData.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuBackup, Me.mnuImportTxt, Me.mnuImportMDB})
+        Me.mnuData.Text = "&Data"
+        '
+        'mnuBackup
+        '
+        Me.mnuBackup.Index = 0
+        Me.mnuBackup.Text = "&Backup to eLog.txt"
+        '
+        'mnuImportTxt
+        '
+        Me.mnuImportTxt.Index = 1
+        Me.mnuImportTxt.Text = "&Import eLog.txt"
+        '
+        'mnuImportMDB
+        '
+        Me.mnuImportMDB.Index = 2
+        Me.mnuImportMDB.Text = "Import &earlier eLogbook"
+        '
         'frmMain
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
@@ -155,4 +180,8 @@ Partial Class frmMain
     Friend WithEvents mnuCAA As System.Windows.Forms.MenuItem
     Friend WithEvents mnuCAApage2 As System.Windows.Forms.MenuItem
     Friend WithEvents mnuEndorsement As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuData As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuBackup As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImportTxt As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuImportMDB As System.Windows.Forms.MenuItem
 End Class
