@@ -3,39 +3,56 @@
 ''' </summary>
 Public Class frmMain
 
+    ''' <summary>
+    ''' Shows a job's window until it closes, then frees it.
+    ''' </summary>
+    Private Sub ShowJob(ByVal frm As Form)
+        Using frm
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The start-up choice saved in Setup: the logbook on its entry tab (Form) or its list (Grid),
+    ''' or the logbook printout's query dialogs (Query). Blank opens nothing more.
+    ''' </summary>
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        Dim strStartup As String = strDlookup("strStartup", "tblAdmin")
+        If strStartup = "Form" Or strStartup = "Grid" Then
+            Dim frmLog As New frmLogbook()
+            If strStartup = "Grid" Then frmLog.tbCntrl.SelectedIndex = 1
+            ShowJob(frmLog)
+        ElseIf strStartup = "Query" Then
+            QueryReport("Logbook")
+        End If
+    End Sub
+
     Private Sub mnuCommanders_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCommanders.Click
-        Dim frmCapt As New frmCommanders()
-        frmCapt.ShowDialog()
+        ShowJob(New frmCommanders())
     End Sub
 
     Private Sub mnuCoPilots_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCoPilots.Click
-        Dim frmCoP As New frmCoPilots()
-        frmCoP.ShowDialog()
+        ShowJob(New frmCoPilots())
     End Sub
 
     Private Sub mnuBIF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBIF.Click
-        Dim frmB As New frmBIF()
-        frmB.ShowDialog()
+        ShowJob(New frmBIF())
     End Sub
 
     Private Sub mnuLogEntries_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLogEntries.Click
-        Dim frmLog As New frmLogbook()
-        frmLog.ShowDialog()
+        ShowJob(New frmLogbook())
     End Sub
 
     Private Sub mnuAircraft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAircraft.Click
-        Dim frmAcft As New frmAircraft()
-        frmAcft.ShowDialog()
+        ShowJob(New frmAircraft())
     End Sub
 
     Private Sub mnuSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSetup.Click
-        Dim frmS As New frmSetup()
-        frmS.ShowDialog()
+        ShowJob(New frmSetup())
     End Sub
 
     Private Sub mnuRegister_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRegister.Click
-        Dim frmR As New frmRegister()
-        frmR.ShowDialog()
+        ShowJob(New frmRegister())
     End Sub
 
     Private Sub mnuBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBackup.Click
@@ -76,17 +93,14 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuCAA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCAA.Click
-        Dim frmC As New frmCAA()
-        frmC.ShowDialog()
+        ShowJob(New frmCAA())
     End Sub
 
     Private Sub mnuCAApage2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCAApage2.Click
-        Dim frmR As New frmReports(Nothing, "CAArenewal_2")
-        frmR.ShowDialog()
+        ShowJob(New frmReports(Nothing, "CAArenewal_2"))
     End Sub
 
     Private Sub mnuEndorsement_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEndorsement.Click
-        Dim frmR As New frmReports(Nothing, "Endorsement")
-        frmR.ShowDialog()
+        ShowJob(New frmReports(Nothing, "Endorsement"))
     End Sub
 End Class

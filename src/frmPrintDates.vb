@@ -60,6 +60,7 @@ Public Class frmPrintDates
         yearText = Year(Today)
         datFrom.Text = "1 Jan " & yearText
 
+        datFrom.Text = "1 Nov 2007"
         datTo.Text = Today.ToString("dd MMM yyyy")
     End Sub
 
