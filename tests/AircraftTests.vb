@@ -8,7 +8,7 @@ Public Class AircraftTests
     Public Sub AircraftAddedFromTheLogbookIsOfferedForItsEntries()
         StartProgram()
         Dim offered() As String = Nothing
-        Dim messages As List(Of String) = LogbookTests.Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
+        Dim messages As List(Of String) = Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
                 log.btnReg.PerformClick()
                 offered = log.cmbReg.Items.Cast(Of String)().ToArray()
@@ -32,7 +32,7 @@ Public Class AircraftTests
     Public Sub DuplicateRegistrationIsRefused()
         StartProgram()
         Dim regs() As String = Nothing
-        Dim messages As List(Of String) = LogbookTests.Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
+        Dim messages As List(Of String) = Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
             Sub(acft)
                 For Each strReg As String In {"ZS-ABC", "ZS-XYZ", "zs-abc"}
                     Click(acft.ToolBar1, acft.btnAddNew)
@@ -58,7 +58,7 @@ Public Class AircraftTests
         Dim visible() As String = Nothing
         Dim all() As String = Nothing
         Dim multi As Boolean
-        Dim messages As List(Of String) = LogbookTests.Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
+        Dim messages As List(Of String) = Opened(Of frmAircraft)(AddressOf New frmMain().mnuAircraft.PerformClick,
             Sub(acft)
                 visible = Listed(acft.lstview)
                 acft.btnFilter.Pushed = False

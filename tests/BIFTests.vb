@@ -4,7 +4,7 @@ Public Class BIFTests
     Public Sub BroughtForwardHoursSavedThroughTheFormAreTotalised()
         StartProgram()
         Dim strSummary As String = Nothing
-        Dim messages As List(Of String) = FromMenu(Of frmBIF)(New frmMain().mnuBIF,
+        Dim messages As List(Of String) = Opened(Of frmBIF)(AddressOf New frmMain().mnuBIF.PerformClick,
             Sub(f)
                 Click(f.ToolBar1, f.btnAddNew)
                 f.txtDate.Text = "01 Jan 2020"

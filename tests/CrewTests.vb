@@ -8,7 +8,7 @@ Public Class CrewTests
     Public Sub CommanderAddedThroughTheFormIsListedAndFoundBySearch()
         StartProgram()
         Dim found() As String = Nothing
-        Dim messages As List(Of String) = FromMenu(Of frmCommanders)(New frmMain().mnuCommanders,
+        Dim messages As List(Of String) = Opened(Of frmCommanders)(AddressOf New frmMain().mnuCommanders.PerformClick,
             Sub(f)
                 f.txtName.Text = "Smith"
                 f.txtTel.Text = "555 1234"
@@ -29,7 +29,7 @@ Public Class CrewTests
         StartProgram()
         Dim visible() As String = Nothing
         Dim all() As String = Nothing
-        Dim messages As List(Of String) = FromMenu(Of frmCoPilots)(New frmMain().mnuCoPilots,
+        Dim messages As List(Of String) = Opened(Of frmCoPilots)(AddressOf New frmMain().mnuCoPilots.PerformClick,
             Sub(f)
                 f.txtName.Text = "Brown"
                 f.chkArchive.Checked = True

@@ -141,10 +141,8 @@ Public Class DataTests
         Return Sub(f As Form)
                    Dim fld As FieldInfo = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
                    Dim dlg As Object = fld?.GetValue(f)
-                   Dim part As Func(Of String, Object) = Function(s) GetType(FileDialog).GetField(s, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
                    If TypeOf dlg Is FileDialog Then
-                       part("fileNameComboBox").Text = strPath
-                       part("openSaveButton").PerformClick()
+                       ChooseFile(f, strPath)
                        Return
                    End If
                    If dlg Is Nothing Then f.Controls.OfType(Of TextBox)().Single().Text = strDate Else dlg.SelectedPath = strPath

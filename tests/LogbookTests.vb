@@ -1,25 +1,5 @@
 Public Class LogbookTests
 
-    ''' <summary>
-    ''' Runs open (a menu entry's or a button's click) and plays the user in each window it opens:
-    ''' drive in the T window, other in a window that one opens. Each is then closed, and disposed
-    ''' (Mono's finalizer fails on a dialog left closed). Drive runs after Modal's timer tick, so
-    ''' that timer answers drive's message boxes too; they are returned.
-    ''' </summary>
-    Friend Shared Function Opened(Of T As Form)(ByVal open As Action, ByVal drive As Action(Of T), Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
-        Dim forms As New List(Of Form)
-        Dim messages As List(Of String) = Modal(open, Nothing,
-                                                Sub(f)
-                                                    forms.Add(f)
-                                                    f.BeginInvoke(Sub()
-                                                                      If TypeOf f Is T Then drive(f) Else other(f)
-                                                                      f.Close()
-                                                                  End Sub)
-                                                End Sub)
-        forms.ForEach(Sub(f) f.Dispose())
-        Return messages
-    End Function
-
     Private Shared Sub Entry(ByVal strDate As String, ByVal strReg As String, ByVal strCapacity As String, ByVal strRoute As String, ByVal strTime As String)
         sqlDB("INSERT INTO tblLogtxt (datDate, strRegistration, strCapacity, strCommander, strRoute, dblFltTime) VALUES (#" & strDate & "#, '" & strReg & "', '" & strCapacity & "', 'Bob', '" & strRoute & "', " & strTime & ")")
     End Sub

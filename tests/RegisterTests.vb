@@ -3,7 +3,7 @@ Public Class RegisterTests
     Private Const Warning As String = "This feature will send your eLogbook serial number and unique number, via an email message, to the eLogbook server."
 
     Private Shared Sub OpenRegister(ByVal act As Action(Of frmRegister))
-        Assert.Empty(FromMenu(New frmMain().mnuRegister, act))
+        Assert.Empty(Opened(AddressOf New frmMain().mnuRegister.PerformClick, act))
     End Sub
 
     Private Shared Function Request(ByVal frm As frmRegister) As List(Of String)

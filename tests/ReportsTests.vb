@@ -28,29 +28,25 @@ Public Class ReportsTests
     ''' </summary>
     Private Shared Function ShowReport(ByVal mnu As MenuItem, ByVal strFrom As String, ByVal strTo As String, ByVal untick() As String, Optional ByVal viewer As Action(Of frmReports) = Nothing) As String
         Dim strShown As String = Nothing
-        Dim opened As New List(Of Form)
-        Modal(Sub() mnu.PerformClick(), Nothing,
-              Sub(d)
-                  opened.Add(d)
-                  If TypeOf d Is frmPrintDates Then
-                      Dim p As frmPrintDates = DirectCast(d, frmPrintDates)
-                      p.datFrom.Text = strFrom
-                      p.datTo.Text = strTo
-                      Click(p.ToolBar1, If(strFrom Is Nothing, p.btnExit, p.btnPrint))
-                  ElseIf TypeOf d Is frmAcftClass Then
-                      Dim a As frmAcftClass = DirectCast(d, frmAcftClass)
-                      For Each chk As CheckBox In a.Controls.OfType(Of CheckBox)()
-                          chk.Checked = untick Is Nothing OrElse Not untick.Contains(chk.Text)
-                      Next
-                      Click(a.ToolBar1, If(untick Is Nothing, a.btnExit, a.btnSubmit))
-                  Else
-                      Dim r As frmReports = DirectCast(d, frmReports)
-                      strShown = r.xTal.Controls(0).Text
-                      If viewer IsNot Nothing Then viewer(r)
-                      r.Close()
-                  End If
-              End Sub)
-        opened.ForEach(Sub(f) f.Dispose())
+        Opened(Of frmReports)(AddressOf mnu.PerformClick,
+            Sub(r)
+                strShown = r.xTal.Controls(0).Text
+                If viewer IsNot Nothing Then viewer(r)
+            End Sub,
+            Sub(d)
+                If TypeOf d Is frmPrintDates Then
+                    Dim p As frmPrintDates = DirectCast(d, frmPrintDates)
+                    p.datFrom.Text = strFrom
+                    p.datTo.Text = strTo
+                    Click(p.ToolBar1, If(strFrom Is Nothing, p.btnExit, p.btnPrint))
+                Else
+                    Dim a As frmAcftClass = DirectCast(d, frmAcftClass)
+                    For Each chk As CheckBox In a.Controls.OfType(Of CheckBox)()
+                        chk.Checked = untick Is Nothing OrElse Not untick.Contains(chk.Text)
+                    Next
+                    Click(a.ToolBar1, If(untick Is Nothing, a.btnExit, a.btnSubmit))
+                End If
+            End Sub)
         Return strShown
     End Function
 
@@ -62,14 +58,6 @@ Public Class ReportsTests
         Dim intAt As Integer = Regex.Match(lines(2), "(?<=^|\s)" & strColumn & "(?=\s|$)").Index
         Return lines.Skip(3).Select(Function(l) If(l.Length > intAt, l.Substring(intAt).Split(" "c)(0), "")).ToArray()
     End Function
-
-    ''' <summary>
-    ''' Answers Mono's file dialog with a file name.
-    ''' </summary>
-    Private Shared Sub SaveAs(ByVal dlg As Form, ByVal strFile As String)
-        dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
-        DirectCast(dlg.AcceptButton, Button).PerformClick()
-    End Sub
 
     <Fact>
     Public Sub LogbookPrintoutShowsTheEntriesWithBroughtForwardTotals()
@@ -157,7 +145,7 @@ Public Class ReportsTests
     ''' </summary>
     Private Shared Function RenewalPreview(ByRef messages As List(Of String)) As String()
         Dim lines() As String = Nothing
-        messages = FromMenu(Of frmCAA)(New frmMain().mnuCAA,
+        messages = Opened(Of frmCAA)(AddressOf New frmMain().mnuCAA.PerformClick,
             Sub(f) lines = f.lstView.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray())
         Return lines
     End Function
@@ -186,7 +174,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub RenewalDetailsAreSavedAndHelpShownWithNoHoursLogged()
         Fleet()
-        Dim messages As List(Of String) = FromMenu(Of frmCAA)(New frmMain().mnuCAA,
+        Dim messages As List(Of String) = Opened(Of frmCAA)(AddressOf New frmMain().mnuCAA.PerformClick,
             Sub(f)
                 f.txtNationality.Text = "South African"
                 f.datMedical.Text = "30 Jun 2025"
@@ -202,9 +190,7 @@ Public Class ReportsTests
     <Fact>
     Public Sub RenewalWithoutOwnerOrLicenceIsRefused()
         StartProgram()
-        Dim opened As Form = Nothing
-        Dim messages As List(Of String) = Modal(Sub() Call New frmMain().mnuCAA.PerformClick(), Nothing, Sub(f) opened = f)
-        If opened IsNot Nothing Then opened.Dispose()
+        Dim messages As List(Of String) = Opened(Of frmCAA)(AddressOf New frmMain().mnuCAA.PerformClick, Sub(f) f.Close())
         Assert.Equal({"You cannot run this report until you have entered your name and license number under the Setup section."}, messages)
     End Sub
 
@@ -215,26 +201,20 @@ Public Class ReportsTests
         AddFlight("10 Mar 2024", "ZS-ABC", "P1", 2.5)
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), "eLogbookExport")
         Directory.CreateDirectory(strFolder)
-        Dim caa As frmCAA = Nothing
         Dim intSaved As Integer
-        Dim messages As List(Of String) = Modal(Sub() Call New frmMain().mnuCAA.PerformClick(), Nothing,
+        Dim messages As List(Of String) = Opened(Of frmCAA)(AddressOf New frmMain().mnuCAA.PerformClick,
+            Sub(caa)
+                Click(caa.ToolBar1, caa.btnPrintIt)
+                Click(caa.ToolBar1, caa.btnPrint2)
+            End Sub,
             Sub(d)
-                If TypeOf d Is frmCAA Then
-                    caa = DirectCast(d, frmCAA)
-                    Click(caa.ToolBar1, caa.btnPrintIt)
-                    Click(caa.ToolBar1, caa.btnPrint2)
-                    caa.Close()
-                ElseIf TypeOf d Is frmReports Then
-                    Dim r As frmReports = DirectCast(d, frmReports)
-                    Click(r.ToolBar1, r.btnExport)
-                    r.Close()
-                    r.Dispose()
+                If TypeOf d Is frmReports Then
+                    Click(DirectCast(d, frmReports).ToolBar1, DirectCast(d, frmReports).btnExport)
                 Else
                     intSaved += 1
-                    SaveAs(d, Path.Combine(strFolder, intSaved & ".doc"))
+                    ChooseFile(d, Path.Combine(strFolder, intSaved & ".doc"))
                 End If
             End Sub)
-        caa.Dispose()
         Assert.Equal({"Report has been successfully saved.", "Report has been successfully saved."}, messages)
         Dim strFirst As String = File.ReadAllText(Path.Combine(strFolder, "1.doc"))
         Dim strSecond As String = File.ReadAllText(Path.Combine(strFolder, "2.doc"))

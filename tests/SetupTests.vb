@@ -3,7 +3,7 @@ Public Class SetupTests
     <Fact>
     Public Sub ChangedOptionsAreWrittenToTblAdmin()
         StartProgram()
-        Dim messages As List(Of String) = FromMenu(Of frmSetup)(New frmMain().mnuSetup,
+        Dim messages As List(Of String) = Opened(Of frmSetup)(AddressOf New frmMain().mnuSetup.PerformClick,
             Sub(f)
                 Assert.True(f.optBlank.Checked)
                 f.optGrid.Checked = True

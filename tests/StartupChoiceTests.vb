@@ -29,7 +29,7 @@ Public Class StartupChoiceTests
             {"frmLogbook0", Function(f) f.optForm}, {"frmLogbook1", Function(f) f.optGrid},
             {"frmPrintDates", Function(f) f.optQuery}, {"", Function(f) f.optBlank}}
         For Each choice As KeyValuePair(Of String, Func(Of frmSetup, RadioButton)) In choices
-            FromMenu(Of frmSetup)(New frmMain().mnuSetup, Sub(f) choice.Value(f).Checked = True)
+            Opened(Of frmSetup)(AddressOf New frmMain().mnuSetup.PerformClick, Sub(f) choice.Value(f).Checked = True)
             Assert.Equal(choice.Key, If(NextStart(), ""))
         Next
     End Sub

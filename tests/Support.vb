@@ -76,20 +76,31 @@ Public Module Support
     End Function
 
     ''' <summary>
-    ''' Clicks a main-menu entry and, in the window it opens, plays the user with drive, then closes
-    ''' that window. Returns the message boxes shown meanwhile.
+    ''' Runs open (a menu entry's or a button's click) and plays the user in each window it opens:
+    ''' drive in the T window, other in any other. Each is then closed, and disposed (Mono's
+    ''' finalizer fails on a dialog left closed). Returns the message boxes shown meanwhile.
     ''' </summary>
-    Public Function FromMenu(Of T As Form)(ByVal item As MenuItem, ByVal drive As Action(Of T), Optional ByVal answer As Func(Of String, DialogResult) = Nothing) As List(Of String)
-        Dim opened As Form = Nothing
-        Dim messages As List(Of String) = Modal(Sub() item.PerformClick(), answer,
+    Public Function Opened(Of T As Form)(ByVal open As Action, ByVal drive As Action(Of T), Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
+        Dim forms As New List(Of Form)
+        Dim messages As List(Of String) = Modal(open, Nothing,
                                                 Sub(f)
-                                                    opened = f
-                                                    drive(DirectCast(f, T))
+                                                    forms.Add(f)
+                                                    If TypeOf f Is T Then
+                                                        drive(DirectCast(f, T))
+                                                    ElseIf other IsNot Nothing Then
+                                                        other(f)
+                                                    End If
                                                     f.Close()
                                                 End Sub)
-        ' Disposed here: Mono's finalizer can fail on a closed dialog's fonts.
-        Assert.NotNull(opened)
-        opened.Dispose()
+        forms.ForEach(Sub(f) f.Dispose())
         Return messages
     End Function
+
+    ''' <summary>
+    ''' Answers Mono's file dialog with a file name.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal dlg As Form, ByVal strFile As String)
+        dlg.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
+        DirectCast(dlg.AcceptButton, Button).PerformClick()
+    End Sub
 End Module
