@@ -3,7 +3,6 @@
 ' a report is its name and the rows and columns of the table given to SetDataSource, a page at a
 ' time. The viewer shows that plain rendering, ExportToDisk writes it to the named file whatever
 ' the format, and printing sends it to the printer through System.Drawing.Printing.
-Imports System.Linq
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared
 

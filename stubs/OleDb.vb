@@ -23,7 +23,8 @@ Namespace Global.System.Data.OleDb
 
         Friend Inner As SqliteConnection
         Public Property ConnectionString As String
-        Private ReadOnly Attached As New Collections.Generic.Dictionary(Of String, String)
+        Private ReadOnly Attached As New Dictionary(Of String, String)
+        Private links As DataTable
 
         Public Sub New()
         End Sub
@@ -56,15 +57,19 @@ Namespace Global.System.Data.OleDb
             If Inner IsNot Nothing Then Inner.Close()
             Inner = Nothing
             Attached.Clear()
+            links = Nothing
         End Sub
 
         ''' <summary>
         ''' Jet's linked tables (MSysObjects rows of Type 6): a linked name in the SQL becomes its
-        ''' table in the linked database file, attached when first named.
+        ''' table in the linked database file, attached when first named. The links are read once a
+        ''' connection.
         ''' </summary>
         Friend Function Linked(ByVal strSql As String) As String
-            Dim links As New DataTable
-            links.Load(New SqliteCommand("SELECT Name, ForeignName, Database FROM MSysObjects WHERE Type = 6", Inner).ExecuteReader())
+            If links Is Nothing Then
+                links = New DataTable
+                links.Load(New SqliteCommand("SELECT Name, ForeignName, Database FROM MSysObjects WHERE Type = 6", Inner).ExecuteReader())
+            End If
             For Each r As DataRow In links.Rows
                 Dim strName As String = "\b" & r("Name") & "\b"
                 If Not Regex.IsMatch(strSql, strName, RegexOptions.IgnoreCase) Then Continue For

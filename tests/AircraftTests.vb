@@ -1,9 +1,5 @@
 Public Class AircraftTests
 
-    Private Shared Function Listed(ByVal lst As ListView) As String()
-        Return lst.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
-    End Function
-
     <Fact>
     Public Sub AircraftAddedFromTheLogbookIsOfferedForItsEntries()
         StartProgram()

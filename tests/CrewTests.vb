@@ -1,9 +1,5 @@
 Public Class CrewTests
 
-    Private Shared Function Listed(ByVal lst As ListView) As String()
-        Return lst.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
-    End Function
-
     <Fact>
     Public Sub CommanderAddedThroughTheFormIsListedAndFoundBySearch()
         StartProgram()

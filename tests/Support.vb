@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Reflection
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -94,6 +93,10 @@ Public Module Support
                                                 End Sub)
         forms.ForEach(Sub(f) f.Dispose())
         Return messages
+    End Function
+
+    Public Function Listed(ByVal lst As ListView) As String()
+        Return lst.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
     End Function
 
     ''' <summary>
