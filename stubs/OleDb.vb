@@ -321,7 +321,8 @@ Namespace Global.System.Data.OleDb
             For n As Integer = 0 To parts.Length - 1 Step 2
                 Dim p As String = parts(n)
                 p = Regex.Replace(p, "#([^#]+)#", Function(m) "'" & CDate(m.Groups(1).Value).ToString("yyyy-MM-dd HH:mm:ss") & "'")
-                p = Regex.Replace(p, "\bLeft\s*\(", "JetLeft(", RegexOptions.IgnoreCase)
+                ' Jet compares text without regard to case; a function's result in SQLite keeps no column collation.
+                p = Regex.Replace(p, "\bLeft\s*\(((?>[^()]+|\((?<d>)|\)(?<-d>))*)\)", "(JetLeft($1) COLLATE NOCASE)", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\bTrue\b", "-1", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\bFalse\b", "0", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\?", Function(m)

@@ -12,7 +12,7 @@ Public Class CrewTests
                 f.txtName.Text = "Jones"
                 Click(f.ToolBar1, f.btnSave)
                 Assert.Equal({"Jones", "Smith"}, Listed(f.lstview))
-                f.txtFilter.Text = "Sm"
+                f.txtFilter.Text = "sm"
                 found = Listed(f.lstview)
             End Sub)
         Assert.Equal({"No records could be found", "Commander details updated.", "Commander details updated."}, messages)
