@@ -134,8 +134,9 @@ Public Class frmBIF
         End If
 
         ' A is sized with one spare slot (0..n) but only 0..n-1 are filled, in the query's strType
-        ' order. ChangeIndex relies on list row i matching A(i). For example, with n = 5, A runs
-        ' 0..5 and the keys sit in A(0)..A(4).
+        ' order. Each list row carries its intReg in Tag, so a picked row finds its own key in A
+        ' after the list is sorted. For example, with n = 5, A runs 0..5 and the keys sit in
+        ' A(0)..A(4).
         ReDim A(n)
         lblRecords.Text = n & " Records."
 
@@ -162,6 +163,7 @@ Public Class frmBIF
                 lvwsub = New ListViewItem.ListViewSubItem
                 lvwsub.Text = oRd.Item("strClass")
                 lvw.SubItems.Add(lvwsub)
+                lvw.Tag = oRd.Item("intReg")
                 lstView.Items.Add(lvw)
                 lvw = Nothing
                 lvwsub = Nothing
@@ -416,9 +418,9 @@ Public Class frmBIF
                 NOCHECK = False
                 Exit Sub
             End If
-            ' The list index is 0-based and q is 1-based. Selecting the third row gives index 2
-            ' and q = 3.
-            q = CInt(lstView.SelectedIndices(0).ToString) + 1
+            ' q is the 1-based position in A of the picked row's key, found by the intReg in its
+            ' Tag; the row's index no longer matches once the list is sorted.
+            q = Array.IndexOf(A, CInt(lstView.SelectedItems(0).Tag)) + 1
         End If
         ' A is one slot longer than the row count, so U is n - 1. With n = 5, U = 4 and Last gives
         ' q = 5, which reads A(4).

@@ -22,22 +22,25 @@ Public Class BIFTests
     End Sub
 
     <Fact>
-    Public Sub BroughtForwardEntryPickedInTheListIsEditedThenDeleted()
+    Public Sub BroughtForwardEntryPickedInTheSortedListIsEditedThenDeleted()
         StartProgram()
-        sqlDB("INSERT INTO tblBIF (intReg, datDate, strType, strClass, strEngine, blnMulti, BI_P1_day_ME) VALUES (1, #01 Jan 2020#, 'BE20', 'Landplane', 'Turbine', True, 10)")
+        sqlDB("INSERT INTO tblBIF (intReg, datDate, strType, strClass, strEngine, blnMulti, BI_P1_day_ME) VALUES (1, #01 Jan 2020#, 'PA28', 'Landplane', 'Piston', True, 10), (2, #01 Jan 2020#, 'R44', 'Helicopter', 'Piston', True, 20), (3, #01 Jan 2020#, 'BE58', 'Landplane', 'Piston', True, 30)")
         Dim totals As New List(Of Double)
         Dim messages As List(Of String) = Opened(Of frmBIF)(AddressOf New frmMain().mnuBIF.PerformClick,
             Sub(f)
+                ' The "Class" header sorts the list; R44 (Helicopter) comes first.
+                f.GetType().GetMethod("lstView_ColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.lstView, New ColumnClickEventArgs(1)})
+                Assert.Equal("R44", f.lstView.Items(0).Text)
                 f.lstView.Items(0).Selected = True
-                Assert.Equal("10.0", f.txtBI_P1_Day.Text)
+                Assert.Equal({"R44", "20.0"}, {f.txtType.Text, f.txtBI_P1_Day.Text})
                 f.txtBI_P3_Day.Text = "5"
                 Click(f.ToolBar1, f.btnSave)
                 totals.Add(BI_Totalise())
-                f.lstView.Items(0).Selected = True
+                f.lstView.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "R44").Selected = True
                 Click(f.ToolBar1, f.btnDeleteRecord)
                 totals.Add(BI_Totalise())
             End Sub)
-        Assert.Equal({"BE20 intial record updated", "BE20 initial entry deleted"}, messages)
-        Assert.Equal({15.0, 0.0}, totals)
+        Assert.Equal({"R44 intial record updated", "R44 initial entry deleted"}, messages)
+        Assert.Equal({65.0, 40.0}, totals)
     End Sub
 End Class
