@@ -38,9 +38,9 @@ Public Class frmReports
         Me.Text = "eLogbook reports"
 
         xTal.Height = Me.Height - 100
-        xTal.Width = Me.Width
-        xTal.Left = Me.Left
-        xTal.Top = Me.Top + 55
+        xTal.Width = Me.ClientSize.Width
+        xTal.Left = 0
+        xTal.Top = 55
 
         If strReport = "Logbook" Or strReport = "Period" Then
 

@@ -127,6 +127,8 @@ Public Class ReportsTests
         Dim pages As New List(Of String)
         Dim strFirst As String = ShowReport(New frmMain().mnuLogbookReport, "1 Mar 2024", "31 Mar 2024", {},
             Sub(r)
+                ' The viewer lies in the window under the toolbar, whatever the window's place on the screen.
+                Assert.True(r.ClientRectangle.Contains(r.xTal.Bounds) AndAlso r.xTal.Top >= r.ToolBar1.Bottom, r.xTal.Bounds.ToString())
                 Click(r.ToolBar1, r.btnNExt)
                 pages.Add(r.xTal.Controls(0).Text)
                 Click(r.ToolBar1, r.btnPrevious)

@@ -81,17 +81,24 @@ Public Module Support
     ''' </summary>
     Public Function Opened(Of T As Form)(ByVal open As Action, ByVal drive As Action(Of T), Optional ByVal other As Action(Of Form) = Nothing) As List(Of String)
         Dim forms As New List(Of Form)
+        Dim failure As Exception = Nothing
         Dim messages As List(Of String) = Modal(open, Nothing,
                                                 Sub(f)
                                                     forms.Add(f)
-                                                    If TypeOf f Is T Then
-                                                        drive(DirectCast(f, T))
-                                                    ElseIf other IsNot Nothing Then
-                                                        other(f)
-                                                    End If
+                                                    Try
+                                                        If TypeOf f Is T Then
+                                                            drive(DirectCast(f, T))
+                                                        ElseIf other IsNot Nothing Then
+                                                            other(f)
+                                                        End If
+                                                    Catch ex As Exception
+                                                        ' A failed assertion closes the window too, so the run goes on.
+                                                        If failure Is Nothing Then failure = ex
+                                                    End Try
                                                     f.Close()
                                                 End Sub)
         forms.ForEach(Sub(f) f.Dispose())
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return messages
     End Function
 
