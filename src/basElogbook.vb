@@ -325,9 +325,9 @@ L1:     MsgBox(Err.Description)
         If intRowCount <> 0 Then
             sql = "SELECT Sum(tblLogtxt.dblFltTime) AS xx FROM tblLogtxt;"
             cmd = New OleDbCommand(sql, cn)
-            ' Sum is read only when rows exist. On an empty table it yields Null, whose string
-            ' form is empty and would not convert to Double.
-            dblTime = cmd.ExecuteScalar.ToString
+            ' Sum is Null when every flight time is Null (an empty table is skipped above); Nzz
+            ' reads that as 0.
+            dblTime = Nzz(cmd.ExecuteScalar)
             cmd = Nothing
 
             ' Logged time is rounded to one decimal before the brought-forward total is added,
@@ -411,7 +411,7 @@ L1:     MsgBox(Err.Description)
         ' Rounded to one decimal, e.g. 812.36 becomes 812.4.
         dblBItime = System.Math.Round(dblBItime, 1)
 
-L0:     drw.Close()
+L0:     If Not drw Is Nothing Then drw.Close()
         cmd = Nothing
 
         Return (dblBItime)
@@ -626,14 +626,14 @@ L1: MsgBox(Err.Description, MsgBoxStyle.Critical, "Cleanup Zero's")
 
         On Error GoTo L1
 
-        ' Always at least one decimal: 0 gives "0.0", 5 gives "5.0", 12.25 stays "12.25". The test
-        ' looks only for ".".
+        ' Always at least one decimal: 0 gives "0.0", 5 gives "5.0", 12.25 stays "12.25". The value
+        ' is written with "." whatever the culture, which is what the test looks for.
         If dblValue = 0 Then
             strValue = "0.0"
             Return strValue
         End If
 
-        strValue = CStr(dblValue)
+        strValue = dblValue.ToString(Globalization.CultureInfo.InvariantCulture)
 
         If strValue.IndexOf(".") > -1 Then
             Return strValue

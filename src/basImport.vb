@@ -441,6 +441,9 @@ Exit_Backup:
 Err_Handler:
 
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Backup eLogbook")
+        ' The file and the open reader are let go, so neither stays locked.
+        If Not file Is Nothing Then file.Close()
+        If Not reader Is Nothing Then reader.Close()
         Resume Exit_Backup
 
     End Sub
@@ -552,6 +555,7 @@ ContinueProcessing:
                 impdate = CDate(LogDateString)
             Catch
                 MsgBox("There is an error in the data format in the eLog.txt file.", MsgBoxStyle.Critical, "Data format error")
+                mysr.Close()
                 Exit Function
             End Try
 
@@ -594,6 +598,7 @@ ReadRows:
         line = mysr.ReadLine()
         If line <> "[eLog_Commanders]" Then
             MsgBox("There is a formatting error in the eLog.txt file", MsgBoxStyle.Critical, "txt Format error.")
+            mysr.Close()
             Return False
         End If
 
@@ -607,6 +612,7 @@ ReadRows:
         line = mysr.ReadLine()
         If line <> "[eLog_CoPilots]" Then
             MsgBox("There is a formatting error in the eLog.txt file", MsgBoxStyle.Critical, "txt Format error.")
+            mysr.Close()
             Return False
         End If
 
@@ -620,6 +626,7 @@ ReadRows:
         line = mysr.ReadLine()
         If line <> "[eLog_BIF]" Then
             MsgBox("There is a formatting error in the eLog.txt file", MsgBoxStyle.Critical, "txt Format error.")
+            mysr.Close()
             Return False
         End If
 
@@ -633,6 +640,7 @@ ReadRows:
         line = mysr.ReadLine()
         If line <> "[eLog_Logtxt]" Then  ' check to see if correct header
             MsgBox("There is a formatting error in the eLog.txt file", MsgBoxStyle.Critical, "txt Format error.")
+            mysr.Close()
             Return False
         End If
 
@@ -918,6 +926,7 @@ ReadRows:
             da.Update(ds, "tblLogtxt")
         Catch errorData As Exception
             MsgBox(errorData.Message)
+            Return False
         End Try
 
         da = Nothing : ds = Nothing

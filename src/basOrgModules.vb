@@ -25,16 +25,18 @@ Module basOrgModules
         Dim n As Integer
 
         strValue = CStr(dblValue)
+        ' The decimal separator of the current culture, which CStr writes and CDbl reads back.
+        Dim strSep As String = Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
 
         Dim intLen As Integer = Len(strValue)
         For n = 1 To intLen
             Dim strKar As String = Mid(strValue, n, 1)
-            If Mid(strValue, n, 1) = "." Then
+            If Mid(strValue, n, 1) = strSep Then
                 Return (strValue)
             End If
 
         Next
-        Return (strValue & ".0")
+        Return (strValue & strSep & "0")
     End Function
 
     'Convert numeric to string (::)
@@ -106,7 +108,7 @@ Module basOrgModules
             n = 1
         End If
 
-        If n = 0 Then MsgBox("Format error")
+        If n = 0 Then MsgBox("Format error") : Return (0)
 
         intHrs = CStr(Left(strInput, intHrsLen - n - 1))
 
@@ -160,9 +162,9 @@ Module basOrgModules
             yy = yy + 1900
         End If
 
-        intTemp = dd - 32075 + 1461 * (yy + 4800 + (mm - 14) / 12) / 4
-        intTemp = intTemp + 367 * (mm - 2 - (mm - 14) / 12 * 12) / 12
-        intTemp = intTemp - 3 * ((yy + 4900 + (mm - 14) / 12) / 100) / 4
+        intTemp = dd - 32075 + 1461 * (yy + 4800 + (mm - 14) \ 12) \ 4
+        intTemp = intTemp + 367 * (mm - 2 - ((mm - 14) \ 12) * 12) \ 12
+        intTemp = intTemp - 3 * ((yy + 4900 + (mm - 14) \ 12) \ 100) \ 4
 
         Julian_days = intTemp
     End Function
@@ -177,7 +179,7 @@ Module basOrgModules
 
         'Is it multi or single engine?
 
-        strValue = (cnt.ExecuteScalar.ToString)
+        strValue = Convert.ToString(cnt.ExecuteScalar)
 
         If strValue = "False" Then
             strValue = "SE"

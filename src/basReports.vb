@@ -180,28 +180,29 @@ Module basReports
         ' No WHERE clause, so every row of tblLogtxt gets the same brought-forward totals. The
         ' report query below returns them through tblLogtxt.* as the ST_ columns. Each total is
         ' the flights dated before strStart plus all tblBIF hours that pass strWhere(1). For
-        ' example, 12.3 logged earlier plus 100.0 in tblBIF gives ST_P1_Day_SE = 112.3.
-        sql = "UPDATE tblLogtxt SET tblLogtxt.ST_P1_Day_SE = " & dblP1_SE_D _
-            & ", tblLogtxt.ST_P2_Day_SE = " & dblP2_SE_D _
-            & ", tblLogtxt.ST_Dual_Day_SE = " & dblDual_SE_D _
-            & ", tblLogtxt.ST_Picus_Day_SE = " & dblPic_SE_D _
-            & ", tblLogtxt.ST_P1_Night_SE = " & dblP1_SE_N _
-            & ", tblLogtxt.ST_P2_Night_SE = " & dblP2_SE_N _
-            & ", tblLogtxt.ST_Dual_Night_SE = " & dblDual_SE_N _
-            & ", tblLogtxt.ST_Picus_Night_SE = " & dblPic_SE_N _
-            & ", tblLogtxt.ST_P1_Day_ME = " & dblP1_ME_D _
-            & ", tblLogtxt.ST_P2_Day_ME = " & dblP2_ME_D _
-            & ", tblLogtxt.ST_P3_Day_ME = " & dblP3_ME_D _
-            & ", tblLogtxt.ST_Dual_Day_ME = " & dblDual_ME_D _
-            & ", tblLogtxt.ST_Picus_Day_ME = " & dblPic_ME_D _
-            & ", tblLogtxt.ST_P1_Night_ME = " & dblP1_ME_N _
-            & ", tblLogtxt.ST_P2_Night_ME = " & dblP2_ME_N _
-            & ", tblLogtxt.ST_P3_Night_ME = " & dblP3_ME_N _
-            & ", tblLogtxt.ST_Dual_Night_ME = " & dblDual_ME_N _
-            & ", tblLogtxt.ST_Picus_Night_ME = " & dblPic_ME_N _
-            & ", tblLogtxt.ST_IFR = " & dblIFRFlt _
-            & ", tblLogtxt.ST_Simulator = " & dblSim _
-            & ", tblLogtxt.ST_Instructor = " & dblInstructor _
+        ' example, 12.3 logged earlier plus 100.0 in tblBIF gives ST_P1_Day_SE = 112.3. Str writes
+        ' each total with a "." whatever the culture, as the SQL needs.
+        sql = "UPDATE tblLogtxt SET tblLogtxt.ST_P1_Day_SE = " & Str(dblP1_SE_D) _
+            & ", tblLogtxt.ST_P2_Day_SE = " & Str(dblP2_SE_D) _
+            & ", tblLogtxt.ST_Dual_Day_SE = " & Str(dblDual_SE_D) _
+            & ", tblLogtxt.ST_Picus_Day_SE = " & Str(dblPic_SE_D) _
+            & ", tblLogtxt.ST_P1_Night_SE = " & Str(dblP1_SE_N) _
+            & ", tblLogtxt.ST_P2_Night_SE = " & Str(dblP2_SE_N) _
+            & ", tblLogtxt.ST_Dual_Night_SE = " & Str(dblDual_SE_N) _
+            & ", tblLogtxt.ST_Picus_Night_SE = " & Str(dblPic_SE_N) _
+            & ", tblLogtxt.ST_P1_Day_ME = " & Str(dblP1_ME_D) _
+            & ", tblLogtxt.ST_P2_Day_ME = " & Str(dblP2_ME_D) _
+            & ", tblLogtxt.ST_P3_Day_ME = " & Str(dblP3_ME_D) _
+            & ", tblLogtxt.ST_Dual_Day_ME = " & Str(dblDual_ME_D) _
+            & ", tblLogtxt.ST_Picus_Day_ME = " & Str(dblPic_ME_D) _
+            & ", tblLogtxt.ST_P1_Night_ME = " & Str(dblP1_ME_N) _
+            & ", tblLogtxt.ST_P2_Night_ME = " & Str(dblP2_ME_N) _
+            & ", tblLogtxt.ST_P3_Night_ME = " & Str(dblP3_ME_N) _
+            & ", tblLogtxt.ST_Dual_Night_ME = " & Str(dblDual_ME_N) _
+            & ", tblLogtxt.ST_Picus_Night_ME = " & Str(dblPic_ME_N) _
+            & ", tblLogtxt.ST_IFR = " & Str(dblIFRFlt) _
+            & ", tblLogtxt.ST_Simulator = " & Str(dblSim) _
+            & ", tblLogtxt.ST_Instructor = " & Str(dblInstructor) _
             & ";"
         sqlDB(sql)
 
@@ -485,7 +486,8 @@ Err_Handler:
                 For Each item In Rows
                     ' Matching is by the type text alone; the blnMulti of the tblBIF group is not
                     ' compared. blnAdd is reset once it has been used, so each tblBIF group starts
-                    ' from False.
+                    ' from False. A type flown in two classes has two rows; only the first takes
+                    ' the tblBIF hours, so they are counted once.
                     If item("strType").ToString = strAcType Then blnAdd = True
                 Next
 
@@ -523,6 +525,7 @@ Err_Handler:
                             item("SumOfdblIFRFlt") = Math.Round(Nzz(item("SumOfdblIFRFlt")), 1) + Math.Round(Nzz(dbRead3("SumOfBI_IFR")), 1)
                             item("SumOfdblInstructor") = Math.Round(Nzz(item("SumOfdblInstructor")), 1) + Math.Round(Nzz(dbRead3("SumOfBI_Instructor")), 1)
                             item("SumOfdblSim") = Math.Round(Nzz(item("SumOfdblSim")), 1) + Math.Round(Nzz(dbRead3("SumOfBI_Simulator")), 1)
+                            Exit For
                         End If
                     Next
                 Else

@@ -19,7 +19,8 @@ Public Class frmXtal
         ElseIf e.Button Is btnPrev Then
             xTal.ShowPreviousPage()
         ElseIf e.Button Is btnExport Then
-            FD.ShowDialog()
+            ' A cancelled dialog keeps the name of an earlier export, so it stops the export here.
+            If FD.ShowDialog() <> DialogResult.OK Then Exit Sub
             Dim strFile As String = FD.FileName
             ' Export goes ahead only when the dialog leaves a non-empty file name.
             If Len(strFile) = 0 Then Exit Sub

@@ -217,14 +217,13 @@ Public Class frmBIF
         ' The hidden txtReg holds the key of the loaded record. Empty means a new entry, and 0
         ' selects the INSERT branch below.
         If txtReg.Text = "" Then intReg = 0 Else intReg = txtReg.Text
-        ' This conversion runs before the Try, so an unparseable date propagates to the toolbar
-        ' handler instead of reaching the catch below.
-        Dim dtDate As Date = txtDate.Text
-        ' The date goes into a #...# literal in dd MMM yyyy form, the same format shown in
-        ' lblFormat. For example, 5 March 2010 becomes #05 Mar 2010#.
-        Dim strDatIn As String = dtDate.ToString(("dd MMM yyyy"))
 
         Try
+            ' Inside the Try, so an unparseable date reaches the catch below.
+            Dim dtDate As Date = txtDate.Text
+            ' The date goes into a #...# literal in dd MMM yyyy form, the same format shown in
+            ' lblFormat. For example, 5 March 2010 becomes #05 Mar 2010#.
+            Dim strDatIn As String = dtDate.ToString(("dd MMM yyyy"))
 
 
             ' The Boolean-to-Integer conversion stores True as -1 and False as 0, and these
@@ -315,8 +314,8 @@ Public Class frmBIF
                                           dblSim & ", " & dblIFR & ", " & dblInstructor & ")"
 
                 ' The column list and the VALUES list must stay in the same order and the same
-                ' count. Text values are quoted with apostrophes doubled, and numbers and flags
-                ' are concatenated as they stand.
+                ' count. Text values are quoted with apostrophes doubled, hours go through Str, which
+                ' writes a "." whatever the culture, and flags are concatenated as they stand.
                 sql = "INSERT INTO tblBIF (intReg, datDate, strType, strClass, blnMulti, " & _
                                           "strEngine, blnRetract, blnTailwheel, " & _
                                           "BI_P1_day_SE, BI_P2_day_SE, BI_Dual_day_SE, BI_Picus_day_SE, BI_P1_night_SE, BI_P2_night_SE,BI_Dual_night_SE, BI_Picus_night_SE, " & _
@@ -326,10 +325,10 @@ Public Class frmBIF
                                           "VALUES (" & intReg & ", #" & strDatIn & "#, '" & txtType.Text.Replace("'", "''") & "', '" & _
                                           cmbClass.Text.Replace("'", "''") & "', " & blnMulti & ", '" & cmbEngine.Text.Replace("'", "''") & "', " & _
                                           blnRetract & ", " & blnTailwheel & ", " & _
-                                          dblBI_P1_Day_SE & ",  " & dblBI_P2_Day_SE & ", " & dblBI_Dual_Day_SE & ", " & dblBI_Picus_Day_SE & ", " & dblBI_P1_Night_SE & ", " & dblBI_P2_Night_SE & ", " & dblBI_Dual_Night_SE & ", " & dblBI_Picus_Night_SE & ", " & _
-                                          dblBI_P1_Day_ME & ", " & dblBI_P2_Day_ME & ", " & dblBI_P3_Day_ME & ", " & dblBI_Dual_Day_ME & ", " & dblBI_Picus_Day_ME & ", " & dblBI_P1_Night_ME & ", " & _
-                                          dblBI_P2_Night_ME & ", " & dblBI_P3_Night_ME & ", " & dblBI_Dual_Night_ME & ", " & dblBI_Picus_Night_ME & ", " & _
-                                          dblSim & ", " & dblIFR & ", " & dblInstructor & ")"
+                                          Str(dblBI_P1_Day_SE) & ",  " & Str(dblBI_P2_Day_SE) & ", " & Str(dblBI_Dual_Day_SE) & ", " & Str(dblBI_Picus_Day_SE) & ", " & Str(dblBI_P1_Night_SE) & ", " & Str(dblBI_P2_Night_SE) & ", " & Str(dblBI_Dual_Night_SE) & ", " & Str(dblBI_Picus_Night_SE) & ", " & _
+                                          Str(dblBI_P1_Day_ME) & ", " & Str(dblBI_P2_Day_ME) & ", " & Str(dblBI_P3_Day_ME) & ", " & Str(dblBI_Dual_Day_ME) & ", " & Str(dblBI_Picus_Day_ME) & ", " & Str(dblBI_P1_Night_ME) & ", " & _
+                                          Str(dblBI_P2_Night_ME) & ", " & Str(dblBI_P3_Night_ME) & ", " & Str(dblBI_Dual_Night_ME) & ", " & Str(dblBI_Picus_Night_ME) & ", " & _
+                                          Str(dblSim) & ", " & Str(dblIFR) & ", " & Str(dblInstructor) & ")"
 
                 ' Success is set only when sqlDB returns more than zero. Otherwise it keeps its
                 ' default of False.
@@ -349,10 +348,10 @@ Public Class frmBIF
                 ' has.
                 sql = "UPDATE tblBIF SET intreg = " & intReg & ", datDate = #" & strDatIn & "#, strType = '" & txtType.Text.Replace("'", "''") & "', " & _
                       "strClass = '" & cmbClass.Text.Replace("'", "''") & "', blnMulti = " & blnMulti & ", strEngine = '" & cmbEngine.Text.Replace("'", "''") & "', " & _
-                      "blnRetract = " & blnRetract & ", blnTailwheel = " & blnTailwheel & ",BI_P1_day_SE = " & dblBI_P1_Day_SE & ", BI_P2_day_SE = " & dblBI_P2_Day_SE & ", BI_Dual_day_SE = " & dblBI_Dual_Day_SE & ", BI_Picus_day_SE = " & dblBI_Picus_Day_SE & ", " & _
-                      "BI_P1_night_SE = " & dblBI_P1_Night_SE & ", BI_P2_night_SE = " & dblBI_P2_Night_SE & ", BI_Dual_night_SE = " & dblBI_Dual_Night_SE & ", BI_Picus_night_SE = " & dblBI_Picus_Night_SE & ", BI_P1_day_ME = " & dblBI_P1_Day_ME & ", BI_P2_day_ME = " & dblBI_P2_Day_ME & ", " & _
-                      "BI_P3_day_ME = " & dblBI_P3_Day_ME & ", BI_Dual_day_ME = " & dblBI_Dual_Day_ME & ", BI_Picus_day_ME = " & dblBI_Picus_Day_ME & ", BI_P1_Night_ME = " & dblBI_P1_Night_ME & ", BI_P2_Night_ME = " & dblBI_P2_Night_ME & ", " & _
-                      "BI_P3_Night_ME = " & dblBI_P3_Night_ME & ", BI_Dual_Night_ME = " & dblBI_Dual_Night_ME & ", BI_Picus_Night_ME = " & dblBI_Picus_Night_ME & ", BI_Simulator = " & dblSim & ", BI_IFR = " & dblIFR & ", BI_Instructor = " & dblInstructor & _
+                      "blnRetract = " & blnRetract & ", blnTailwheel = " & blnTailwheel & ",BI_P1_day_SE = " & Str(dblBI_P1_Day_SE) & ", BI_P2_day_SE = " & Str(dblBI_P2_Day_SE) & ", BI_Dual_day_SE = " & Str(dblBI_Dual_Day_SE) & ", BI_Picus_day_SE = " & Str(dblBI_Picus_Day_SE) & ", " & _
+                      "BI_P1_night_SE = " & Str(dblBI_P1_Night_SE) & ", BI_P2_night_SE = " & Str(dblBI_P2_Night_SE) & ", BI_Dual_night_SE = " & Str(dblBI_Dual_Night_SE) & ", BI_Picus_night_SE = " & Str(dblBI_Picus_Night_SE) & ", BI_P1_day_ME = " & Str(dblBI_P1_Day_ME) & ", BI_P2_day_ME = " & Str(dblBI_P2_Day_ME) & ", " & _
+                      "BI_P3_day_ME = " & Str(dblBI_P3_Day_ME) & ", BI_Dual_day_ME = " & Str(dblBI_Dual_Day_ME) & ", BI_Picus_day_ME = " & Str(dblBI_Picus_Day_ME) & ", BI_P1_Night_ME = " & Str(dblBI_P1_Night_ME) & ", BI_P2_Night_ME = " & Str(dblBI_P2_Night_ME) & ", " & _
+                      "BI_P3_Night_ME = " & Str(dblBI_P3_Night_ME) & ", BI_Dual_Night_ME = " & Str(dblBI_Dual_Night_ME) & ", BI_Picus_Night_ME = " & Str(dblBI_Picus_Night_ME) & ", BI_Simulator = " & Str(dblSim) & ", BI_IFR = " & Str(dblIFR) & ", BI_Instructor = " & Str(dblInstructor) & _
                       " WHERE (intReg =" & intReg & ")"
 
                 If sqlDB(sql) > 0 Then Success = True
@@ -467,50 +466,56 @@ Public Class frmBIF
             If IsDBNull(oRd.Item("BI_Instructor")) = False Then txtInstruct.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Instructor")), 1))
             If IsDBNull(oRd.Item("BI_Simulator")) = False Then txtSim.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Simulator")), 1))
             If IsDBNull(oRd.Item("BI_IFR")) = False Then txtIFR.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_IFR")), 1))
-            'SE
-            If IsDBNull(oRd.Item("BI_P1_Day_SE")) = False Then txtBI_P1_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Day_SE")), 1))
-            If IsDBNull(oRd.Item("BI_P2_Day_SE")) = False Then txtBI_P2_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Day_SE")), 1))
-            If IsDBNull(oRd.Item("BI_Dual_Day_SE")) = False Then txtBI_Dual_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Day_SE")), 1))
-            If IsDBNull(oRd.Item("BI_Picus_Day_SE")) = False Then txtBI_Picus_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Day_SE")), 1))
-            If IsDBNull(oRd.Item("BI_P1_Night_SE")) = False Then txtBI_P1_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Night_SE")), 1))
-            If IsDBNull(oRd.Item("BI_P2_Night_SE")) = False Then txtBI_P2_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Night_SE")), 1))
-            If IsDBNull(oRd.Item("BI_Dual_Night_SE")) = False Then txtBI_Dual_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Night_SE")), 1))
-            If IsDBNull(oRd.Item("BI_Picus_Night_SE")) = False Then txtBI_Picus_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Night_SE")), 1))
-            'ME
-            If IsDBNull(oRd.Item("BI_P1_Day_ME")) = False Then txtBI_P1_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Day_ME")), 1))
-            If IsDBNull(oRd.Item("BI_P2_Day_ME")) = False Then txtBI_P2_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Day_ME")), 1))
-            If IsDBNull(oRd.Item("BI_P3_Day_ME")) = False Then txtBI_P3_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P3_Day_ME")), 1))
-            If IsDBNull(oRd.Item("BI_Dual_Day_ME")) = False Then txtBI_Dual_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Day_ME")), 1))
-            If IsDBNull(oRd.Item("BI_Picus_Day_ME")) = False Then txtBI_Picus_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Day_ME")), 1))
-            If IsDBNull(oRd.Item("BI_P1_Night_ME")) = False Then txtBI_P1_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Night_ME")), 1))
-            If IsDBNull(oRd.Item("BI_P2_Night_ME")) = False Then txtBI_P2_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Night_ME")), 1))
-            If IsDBNull(oRd.Item("BI_P3_Night_ME")) = False Then txtBI_P3_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P3_Night_ME")), 1))
-            If IsDBNull(oRd.Item("BI_Dual_Night_ME")) = False Then txtBI_Dual_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Night_ME")), 1))
-            If IsDBNull(oRd.Item("BI_Picus_Night_ME")) = False Then txtBI_Picus_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Night_ME")), 1))
+            ' A single-engine record shows its SE columns and a multi-engine one its ME columns;
+            ' both sets are stored, the unused one as zeros, and they share the boxes.
+            If Not oRd.Item("blnMulti") Then
+                If IsDBNull(oRd.Item("BI_P1_Day_SE")) = False Then txtBI_P1_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Day_SE")), 1))
+                If IsDBNull(oRd.Item("BI_P2_Day_SE")) = False Then txtBI_P2_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Day_SE")), 1))
+                If IsDBNull(oRd.Item("BI_Dual_Day_SE")) = False Then txtBI_Dual_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Day_SE")), 1))
+                If IsDBNull(oRd.Item("BI_Picus_Day_SE")) = False Then txtBI_Picus_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Day_SE")), 1))
+                If IsDBNull(oRd.Item("BI_P1_Night_SE")) = False Then txtBI_P1_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Night_SE")), 1))
+                If IsDBNull(oRd.Item("BI_P2_Night_SE")) = False Then txtBI_P2_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Night_SE")), 1))
+                If IsDBNull(oRd.Item("BI_Dual_Night_SE")) = False Then txtBI_Dual_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Night_SE")), 1))
+                If IsDBNull(oRd.Item("BI_Picus_Night_SE")) = False Then txtBI_Picus_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Night_SE")), 1))
+            Else
+                If IsDBNull(oRd.Item("BI_P1_Day_ME")) = False Then txtBI_P1_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Day_ME")), 1))
+                If IsDBNull(oRd.Item("BI_P2_Day_ME")) = False Then txtBI_P2_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Day_ME")), 1))
+                If IsDBNull(oRd.Item("BI_P3_Day_ME")) = False Then txtBI_P3_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P3_Day_ME")), 1))
+                If IsDBNull(oRd.Item("BI_Dual_Day_ME")) = False Then txtBI_Dual_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Day_ME")), 1))
+                If IsDBNull(oRd.Item("BI_Picus_Day_ME")) = False Then txtBI_Picus_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Day_ME")), 1))
+                If IsDBNull(oRd.Item("BI_P1_Night_ME")) = False Then txtBI_P1_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Night_ME")), 1))
+                If IsDBNull(oRd.Item("BI_P2_Night_ME")) = False Then txtBI_P2_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Night_ME")), 1))
+                If IsDBNull(oRd.Item("BI_P3_Night_ME")) = False Then txtBI_P3_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P3_Night_ME")), 1))
+                If IsDBNull(oRd.Item("BI_Dual_Night_ME")) = False Then txtBI_Dual_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Dual_Night_ME")), 1))
+                If IsDBNull(oRd.Item("BI_Picus_Night_ME")) = False Then txtBI_Picus_Night.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Picus_Night_ME")), 1))
+            End If
 
             'total time
             Dim dblTotal As Double
             ' The total is summed from the boxes while they still hold rounded decimal hours, so
-            ' it must stay before the Hm conversion below. The SE and ME columns fill the same
-            ' boxes, and any non-null column adds whatever its box holds at this point.
-            If IsDBNull(oRd.Item("BI_P1_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Day.Text)
-            If IsDBNull(oRd.Item("BI_P2_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Day.Text)
-            If IsDBNull(oRd.Item("BI_Dual_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Day.Text)
-            If IsDBNull(oRd.Item("BI_Picus_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Day.Text)
-            If IsDBNull(oRd.Item("BI_P1_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Night.Text)
-            If IsDBNull(oRd.Item("BI_P2_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Night.Text)
-            If IsDBNull(oRd.Item("BI_Dual_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Night.Text)
-            If IsDBNull(oRd.Item("BI_Picus_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Night.Text)
-            If IsDBNull(oRd.Item("BI_P1_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Day.Text)
-            If IsDBNull(oRd.Item("BI_P2_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Day.Text)
-            If IsDBNull(oRd.Item("BI_P3_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P3_Day.Text)
-            If IsDBNull(oRd.Item("BI_Dual_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Day.Text)
-            If IsDBNull(oRd.Item("BI_Picus_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Day.Text)
-            If IsDBNull(oRd.Item("BI_P1_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Night.Text)
-            If IsDBNull(oRd.Item("BI_P2_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Night.Text)
-            If IsDBNull(oRd.Item("BI_P3_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P3_Night.Text)
-            If IsDBNull(oRd.Item("BI_Dual_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Night.Text)
-            If IsDBNull(oRd.Item("BI_Picus_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Night.Text)
+            ' it must stay before the Hm conversion below. Like the boxes, it takes the SE columns
+            ' of a single-engine record and the ME columns of a multi-engine one.
+            If Not oRd.Item("blnMulti") Then
+                If IsDBNull(oRd.Item("BI_P1_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Day.Text)
+                If IsDBNull(oRd.Item("BI_P2_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Day.Text)
+                If IsDBNull(oRd.Item("BI_Dual_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Day.Text)
+                If IsDBNull(oRd.Item("BI_Picus_Day_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Day.Text)
+                If IsDBNull(oRd.Item("BI_P1_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Night.Text)
+                If IsDBNull(oRd.Item("BI_P2_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Night.Text)
+                If IsDBNull(oRd.Item("BI_Dual_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Night.Text)
+                If IsDBNull(oRd.Item("BI_Picus_Night_SE")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Night.Text)
+            Else
+                If IsDBNull(oRd.Item("BI_P1_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Day.Text)
+                If IsDBNull(oRd.Item("BI_P2_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Day.Text)
+                If IsDBNull(oRd.Item("BI_P3_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P3_Day.Text)
+                If IsDBNull(oRd.Item("BI_Dual_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Day.Text)
+                If IsDBNull(oRd.Item("BI_Picus_Day_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Day.Text)
+                If IsDBNull(oRd.Item("BI_P1_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P1_Night.Text)
+                If IsDBNull(oRd.Item("BI_P2_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P2_Night.Text)
+                If IsDBNull(oRd.Item("BI_P3_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_P3_Night.Text)
+                If IsDBNull(oRd.Item("BI_Dual_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Dual_Night.Text)
+                If IsDBNull(oRd.Item("BI_Picus_Night_ME")) = False Then dblTotal = dblTotal + CDbl(txtBI_Picus_Night.Text)
+            End If
             lblTotal.Text = dblTotal & " hours"
 
             'checkboxes

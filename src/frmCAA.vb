@@ -71,6 +71,8 @@ Public Class frmCAA
         On Error GoTo L1
         sql = "SELECT tblAdmin.* FROM tblAdmin"
         bindCAA(sql)
+        ' Refused for want of a name or licence: nothing is totalled or saved over the details.
+        If DialogResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
         CreateDataset()
         Preview()
         ' Name and licence are display-only here. The save does not write them, and bindCAA's
@@ -132,6 +134,7 @@ ErrorHandler:
             ' Cancel tells a caller that opened the form with ShowDialog that it was abandoned.
             DialogResult = Windows.Forms.DialogResult.Cancel
             Me.Close()
+            rst.Close()
             Exit Sub
         Else
             MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "Bind CAA report error")

@@ -46,6 +46,7 @@ Public Class frmCoPilots
             bindCoPilots(sql)
         ElseIf e.Button Is btnExit Then
             Me.Close()
+            Exit Sub
         End If
         ProcessFilter()
     End Sub
@@ -83,8 +84,9 @@ Public Class frmCoPilots
         Dim subItem As New ListViewItem.ListViewSubItem
         ' Create a command object and add the select statement from the arguement
         cmd = New OleDbCommand(sql, cn)
-        'Return a count of the rows in a table
+        'Return a count of the rows in a table; positions refer to the old list, so none is kept
         RecCount = RowCount(cmd)
+        intLoc = 0
         'Exit if no records could be found
         If RecCount = 0 Then
             ' When there are no rows, Arr and RecCount keep nothing useful. The list is emptied so
@@ -129,6 +131,7 @@ Public Class frmCoPilots
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Bind CoPilots error")
         Finally
+            If Not dr Is Nothing Then dr.Close()
             NOCHECK = False
         End Try
     End Function
@@ -196,7 +199,8 @@ Public Class frmCoPilots
         ChangeIndex()
     End Sub
     Private Sub ChangeIndex(Optional ByVal strType As String = "None")
-
+        ' With no rows listed Arr is stale or undimensioned, so there is nothing to move to.
+        If RecCount = 0 Then Exit Sub
         NOCHECK = True
         If strType = "Next" Then
             ' Next stops at RecCount and Prev stops at 1. When nothing is selected, intLoc is 0,
@@ -210,7 +214,7 @@ Public Class frmCoPilots
 
         ' Nothing to show when no record is selected in the listview
         If strType = "None" Then
-            If lstView.SelectedIndices.Count = 0 Then Exit Sub
+            If lstView.SelectedIndices.Count = 0 Then NOCHECK = False : Exit Sub
             ' Selected indices are 0-based and intLoc is 1-based.
             intLoc = CInt(lstView.SelectedIndices(0).ToString) + 1
         End If
@@ -257,7 +261,7 @@ Public Class frmCoPilots
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Fill in controls module")
         Finally
-            dr.Close()
+            If Not dr Is Nothing Then dr.Close()
             NOCHECK = False
         End Try
 

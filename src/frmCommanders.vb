@@ -54,8 +54,9 @@ Public Class frmCommanders
 
         ElseIf e.Button Is btnExit Then
             Me.Close()
+            Exit Sub
         End If
-        'irregardless of what you do, you need to process the filter state
+        'whatever you do short of Exit, you need to process the filter state
         ProcessFilter()
 
     End Sub
@@ -98,8 +99,10 @@ Public Class frmCommanders
 
         cmd = New OleDb.OleDbCommand(sql, cn)
 
-        ' With zero rows the list is emptied and A keeps its old contents.
+        ' With zero rows the list is emptied and A keeps its old contents. Positions refer to the
+        ' old list, so none is kept.
         n = RowCount(cmd)
+        q = 0
         If n = 0 Then
             lstview.Clear()
             MsgBox("No records could be found", MsgBoxStyle.Critical, "No data")
@@ -151,6 +154,7 @@ Public Class frmCommanders
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Bind commanders error")
         Finally
+            If Not rdr Is Nothing Then rdr.Close()
             NOCHECK = False
         End Try
 
@@ -226,6 +230,8 @@ Public Class frmCommanders
     End Function
 
     Private Sub ChangeIndex(Optional ByVal strType As String = "None")
+        ' With no rows listed A is stale or empty, so there is nothing to move to.
+        If n = 0 Then Exit Sub
         NOCHECK = True
         If strType = "Next" Then
             If q < n Then
@@ -249,6 +255,7 @@ Public Class frmCommanders
             'item clicked on
             If lstview.SelectedIndices.Count = 0 Then
                 'no item selected
+                NOCHECK = False
                 Exit Sub
             End If
             'locate which item was clicked on
@@ -303,7 +310,7 @@ Public Class frmCommanders
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Fill in controls module")
         Finally
-            rdr.Close()
+            If Not rdr Is Nothing Then rdr.Close()
             NOCHECK = False
         End Try
     End Sub
@@ -329,7 +336,8 @@ Public Class frmCommanders
 
     Private Sub lstview_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstview.KeyDown
         On Error GoTo err_lstview_KeyDown
-        If e.KeyCode = Keys.Delete Then
+        ' Like the Delete button (1), the key deletes only a captain loaded and not edited since.
+        If e.KeyCode = Keys.Delete And ToolBar1.Buttons(1).Enabled Then
             ' With nothing selected this index raises, the handler shows the message, and no
             ' delete runs.
             Dim x As String = lstview.SelectedItems(0).ToString

@@ -75,9 +75,11 @@ Partial Public Class frmLogbook
             Else
                 MsgBox("Logbook entry updated unsuccesful.", MsgBoxStyle.Critical, "eLogbook update")
                 tbCntrl.Focus()
+                ' The entry stays in the form, so it can be put right and saved again.
+                Exit Sub
             End If
-            ' Runs whether or not the save succeeded: the list is reloaded in the current
-            ' order and the form is reset for the next entry.
+            ' After a save the list is reloaded in the current order and the form is reset for
+            ' the next entry.
             If chkAscending.Checked Then
                 sql = "SELECT tblLogtxt.datDate, tblLogtxt.ID, * FROM tblLogtxt ORDER BY tblLogtxt.datDate, ID"
             Else
@@ -355,8 +357,10 @@ L1:
 
         cmd = New OleDbCommand(sql, cn)
 
-        ' The row count is taken before the reader opens so that A can be sized.
+        ' The row count is taken before the reader opens so that A can be sized. A position in
+        ' the old list means nothing in the new one.
         n = RowCount(cmd)
+        q = 0
         If n = 0 Then
             lstView.Clear()
             grpNav.Visible = False
@@ -488,7 +492,7 @@ L1:
         If strType = "Prev" And q = 0 Then q = 1
 
         If strType = "None" Then
-            If lstView.SelectedIndices.Count = 0 Then Exit Sub
+            If lstView.SelectedIndices.Count = 0 Then NOCHECK = False : Exit Sub
             ' The list index is 0-based; adding 1 keeps q on the same 1-based scale as the
             ' navigation buttons.
             q = CInt(lstView.SelectedIndices(0).ToString()) + 1
@@ -701,19 +705,19 @@ L1:
                 ' which the readers test with IsDBNull.
                 If IsDBNull(cmbCoP.Text) Or cmbCoP.Text = Nothing Or cmbCoP.Text = "" Then
                     ' Single quotes in text are doubled so they stay inside the SQL string
-                    ' literals.
+                    ' literals; hours go through Str, which writes a "." whatever the culture.
                     strData = " INSERT INTO tblLogtxt (datDate, strRegistration, strCommander, strCapacity, strRoute, dblFltTime,dblDayFlt, dblNightFlt, dblSim, dblIFRflt, blnPending, strRemarks, strAids, strPlace, dblInstructor, intInstApps, intDayLdg, intNightLdg) " _
                     & "VALUES (#" & strDate & "#, '" & Replace(cmbReg.Text, "'", "''") & "', '" & Replace(cmbCommander.Text, "'", "''") & "', '" & Replace(strCapacity, "'", "''") & "', '" & Replace(txtRoute.Text, "'", "''") & "', " _
-                                & dblTotal & ", " _
-                            & dblFlyDay & ", " _
-                            & dblFlyNight & ", " _
-                            & dblSim & ", " _
-                            & dblIFR & ", " _
+                                & Str(dblTotal) & ", " _
+                            & Str(dblFlyDay) & ", " _
+                            & Str(dblFlyNight) & ", " _
+                            & Str(dblSim) & ", " _
+                            & Str(dblIFR) & ", " _
                             & blnPending & ", " _
                     & "'" & Replace(txtNotes.Text, "'", "''") & "', " _
                     & "'" & Replace(txtNavAids.Text, "'", "''") & "', " _
                     & "'" & Replace(txtPlace.Text, "'", "''") & "'," _
-                    & dblInstructor & ", " _
+                    & Str(dblInstructor) & ", " _
                     & iInst & ", " _
                     & iDayLDg & ", " _
                     & iNightLdg & " )"
@@ -722,14 +726,14 @@ L1:
                     strData = " INSERT INTO tblLogtxt (datDate, strRegistration, strCommander, strCoPilot, strCapacity, strRoute, dblFltTime,dblDayFlt, dblNightFlt,dblSim, dblIFRflt, blnPending, strRemarks, strAids, strPlace, dblInstructor, intInstApps, intDayLdg, intNightLdg) " _
                            & "VALUES (#" & strDate & "#, '" & Replace(cmbReg.Text, "'", "''") & "', '" & Replace(cmbCommander.Text, "'", "''") & "', '" & Replace(cmbCoP.Text, "'", "''") & "', " _
                                        & "'" & Replace(strCapacity, "'", "''") & "', '" & Replace(txtRoute.Text, "'", "''") & "', " _
-                                       & dblTotal & ", " _
-                            & dblFlyDay & ", " _
-                             & dblFlyNight & ", " _
-                                       & dblSim & ", " _
-                            & dblIFR & ", " _
+                                       & Str(dblTotal) & ", " _
+                            & Str(dblFlyDay) & ", " _
+                             & Str(dblFlyNight) & ", " _
+                                       & Str(dblSim) & ", " _
+                            & Str(dblIFR) & ", " _
                                           & blnPending & ", '" _
                            & Replace(txtNotes.Text, "'", "''") & "', '" & Replace(txtNavAids.Text, "'", "''") & "', '" & Replace(txtPlace.Text.ToString, "'", "''") & "'," _
-                                 & dblInstructor & ", " _
+                                 & Str(dblInstructor) & ", " _
                      & iInst & ", " _
                      & iDayLDg & ", " _
                        & iNightLdg & " )"
@@ -739,18 +743,19 @@ L1:
                     strData = "UPDATE tblLogtxt SET datDate = #" & strDate & "#" _
                         & ", strRegistration = '" & Replace(cmbReg.Text, "'", "''") & "'" _
                         & ", strCommander = '" & Replace(cmbCommander.Text, "'", "''") & "'" _
+                        & ", strCoPilot = Null" _
                         & ", strCapacity = '" & Replace(strCapacity, "'", "''") & "'" _
                         & ", strRoute = '" & Replace(txtRoute.Text, "'", "''") & "'" _
-                        & ", dblFltTime = " & dblTotal _
-                        & ",dblDayFlt = " & dblFlyDay _
-                        & ", dblNightFlt = " & dblFlyNight _
-                        & ", dblSim = " & dblSim _
-                        & ", dblIFRFlt = " & dblIFR _
+                        & ", dblFltTime = " & Str(dblTotal) _
+                        & ",dblDayFlt = " & Str(dblFlyDay) _
+                        & ", dblNightFlt = " & Str(dblFlyNight) _
+                        & ", dblSim = " & Str(dblSim) _
+                        & ", dblIFRFlt = " & Str(dblIFR) _
                         & ", blnPending = " & blnPending _
                         & ", strRemarks = '" & Replace(txtNotes.Text, "'", "''") & "'" _
                          & ", strAids = '" & Replace(txtNavAids.Text, "'", "''") & "'" _
                          & ", strPlace = '" & Replace(txtPlace.Text, "'", "''") & "'" _
-                         & ", dblInstructor = " & dblInstructor _
+                         & ", dblInstructor = " & Str(dblInstructor) _
                          & ", intInstApps = " & iInst & ", " _
                          & " intDayLdg = " & iDayLDg _
                          & ", intNightLdg = " & iNightLdg _
@@ -763,16 +768,16 @@ L1:
                       & ", strCoPilot = '" & Replace(cmbCoP.Text, "'", "''") & "'" _
                       & ", strCapacity = '" & Replace(strCapacity, "'", "''") & "'" _
                       & ", strRoute = '" & Replace(txtRoute.Text, "'", "''") & "'" _
-                      & ", dblFltTime = " & dblTotal _
-                      & ",dblDayFlt = " & dblFlyDay _
-                    & ", dblNightFlt = " & dblFlyNight _
-                     & ", dblSim = " & dblSim _
-                      & ", dblIFRFlt = " & dblIFR _
+                      & ", dblFltTime = " & Str(dblTotal) _
+                      & ",dblDayFlt = " & Str(dblFlyDay) _
+                    & ", dblNightFlt = " & Str(dblFlyNight) _
+                     & ", dblSim = " & Str(dblSim) _
+                      & ", dblIFRFlt = " & Str(dblIFR) _
                       & ", blnPending = " & blnPending _
                       & ", strRemarks = '" & Replace(txtNotes.Text, "'", "''") & "'" _
                           & ", strAids = '" & Replace(txtNavAids.Text, "'", "''") & "'" _
                     & ", strPlace = '" & Replace(txtPlace.Text, "'", "''") & "'" _
-                   & ", dblInstructor = " & dblInstructor _
+                   & ", dblInstructor = " & Str(dblInstructor) _
                    & ", intInstApps = " & iInst & ", " _
                      & " intDayLdg = " & iDayLDg _
                       & ", intNightLdg = " & iNightLdg _
@@ -863,8 +868,8 @@ L1:
             Exit Sub
         End If
 
-        If SingleMulti(cmbReg.Text) = "SE" AndAlso cmbCapacity.Text = "P3" Then
-            MsgBox("You cannot be P3 on a single engine aircraft.", MsgBoxStyle.Critical, "Incorrect capacity")
+        If SingleMulti(cmbReg.Text) = "SE" AndAlso (cmbCapacity.Text = "P2" Or cmbCapacity.Text = "P3") Then
+            MsgBox("You cannot be P2 or P3 on a single engine aircraft.", MsgBoxStyle.Critical, "Incorrect capacity")
             cmbCapacity.Text = Nothing
             Exit Sub
         End If

@@ -247,26 +247,25 @@ ErrorHandler:
                 Dim OleDbCommand As New OleDb.OleDbCommand(sql, cn)
                 Dim OleDbDataReader As OleDb.OleDbDataReader = OleDbCommand.ExecuteReader
 
-                ' Unlike the load, each row overwrites the flags, so after the loop they reflect
-                ' only the last tblBIF row, and the multi-engine Picus test replaces the
-                ' single-engine result.
+                ' As in the load, a flag once set stays set, so any tblBIF row with hours in a role
+                ' selects that layout.
                 While OleDbDataReader.Read
-                    If IsDBNull((OleDbDataReader.Item("BI_P2_day_SE"))) And IsDBNull((OleDbDataReader.Item("BI_P2_night_SE"))) Then
+                    If IsDBNull((OleDbDataReader.Item("BI_P2_day_SE"))) And IsDBNull((OleDbDataReader.Item("BI_P2_night_SE"))) And blnP2 = False Then
                         blnP2 = False
                     Else
                         blnP2 = True
                     End If
-                    If IsDBNull((OleDbDataReader.Item("BI_P3_day_ME"))) And IsDBNull((OleDbDataReader.Item("BI_P3_night_ME"))) Then
+                    If IsDBNull((OleDbDataReader.Item("BI_P3_day_ME"))) And IsDBNull((OleDbDataReader.Item("BI_P3_night_ME"))) And blnP3 = False Then
                         blnP3 = False
                     Else
                         blnP3 = True
                     End If
-                    If IsDBNull((OleDbDataReader.Item("BI_Picus_day_SE"))) And IsDBNull((OleDbDataReader.Item("BI_Picus_night_SE"))) Then
+                    If IsDBNull((OleDbDataReader.Item("BI_Picus_day_SE"))) And IsDBNull((OleDbDataReader.Item("BI_Picus_night_SE"))) And blnPicus = False Then
                         blnPicus = False
                     Else
                         blnPicus = True
                     End If
-                    If IsDBNull((OleDbDataReader.Item("BI_Picus_day_ME"))) And IsDBNull((OleDbDataReader.Item("BI_Picus_night_ME"))) Then
+                    If IsDBNull((OleDbDataReader.Item("BI_Picus_day_ME"))) And IsDBNull((OleDbDataReader.Item("BI_Picus_night_ME"))) And blnPicus = False Then
                         blnPicus = False
                     Else
                         blnPicus = True
@@ -358,8 +357,15 @@ ErrorHandler:
                 Dim rptCaa As New rptLicence22
                 rptCaa.SetDataSource(dbset.Tables("tblCAA"))
                 rptCaa.ExportToDisk(crExportType, strPath)
+            ElseIf strReport = "CAArenewal_2" Then
+                Dim rptCAA As New rptCAApage2
+                rptCAA.ExportToDisk(crExportType, strPath)
+            ElseIf strReport = "Endorsement" Then
+                Dim rptEndorsements As New rptEndorsement
+                rptEndorsements.ExportToDisk(crExportType, strPath)
             End If
-            ' Reached after every branch above, including report names that wrote no file.
+            ' Reached after every branch above; each report the program opens has one that writes
+            ' the file.
             MsgBox("Report has been successfully saved.", MsgBoxStyle.Information, "eLogbook report export")
         ElseIf e.Button Is btnExit Then
             Me.Close()

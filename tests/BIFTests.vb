@@ -4,6 +4,7 @@ Public Class BIFTests
     Public Sub BroughtForwardHoursSavedThroughTheFormAreTotalised()
         StartProgram()
         Dim strSummary As String = Nothing
+        Dim shown As String = Nothing
         Dim messages As List(Of String) = Opened(Of frmBIF)(AddressOf New frmMain().mnuBIF.PerformClick,
             Sub(f)
                 Click(f.ToolBar1, f.btnAddNew)
@@ -14,11 +15,40 @@ Public Class BIFTests
                 f.txtIFR.Text = "7"
                 Click(f.ToolBar1, f.btnSave)
                 strSummary = f.lblSummary.Text
+                ' Zeros in the unused multi-engine columns, as a record taken in from an earlier
+                ' eLogbook holds them: the single-engine record still shows its own hours.
+                sqlDB("UPDATE tblBIF SET BI_P1_day_ME = 0, BI_P2_day_ME = 0, BI_Dual_night_ME = 0")
+                f.lstView.Items(0).Selected = True
+                shown = String.Join("/", f.txtBI_P1_Day.Text, f.txtBI_Dual_Night.Text, f.lblTotal.Text)
             End Sub)
         Assert.Equal({"C172 intial record updated"}, messages)
         Assert.Equal(102.5, BI_Totalise())
         Assert.Equal("eLogbook Initial Summary Total: 102.5 Hrs", strSummary)
         Assert.Equal("7", strDlookup("BI_IFR", "tblBIF"))
+        Assert.Equal("100.5/2.0/102.5 hours", shown)
+    End Sub
+
+    <Fact>
+    Public Sub UnreadableDateIsNotSaved()
+        StartProgram()
+        Dim messages As List(Of String) = Opened(Of frmBIF)(AddressOf New frmMain().mnuBIF.PerformClick,
+            Sub(f)
+                Click(f.ToolBar1, f.btnAddNew)
+                f.txtDate.Text = "Jan 2020 first"
+                f.txtType.Text = "C172"
+                f.txtBI_P1_Day.Text = "10"
+                Click(f.ToolBar1, f.btnSave)
+            End Sub)
+        Assert.Equal("Initial record not updated", messages.Last())
+        Assert.Null(strDlookup("strType", "tblBIF"))
+    End Sub
+
+    <Fact>
+    Public Sub AnEarlierDatabaseWithoutAnHoursColumnShowsTheErrorOnce()
+        StartProgram()
+        sqlDB("ALTER TABLE tblBIF DROP COLUMN BI_Picus_night_ME")
+        Dim messages As List(Of String) = Opened(Of frmBIF)(AddressOf New frmMain().mnuBIF.PerformClick, Sub(f) f.Close())
+        Assert.Contains("BI_Picus_night_ME", Assert.Single(messages))
     End Sub
 
     <Fact>

@@ -13,20 +13,25 @@ Public Class LogbookTests
         StartProgram()
         Aircraft("ZS-SEA", False)
         Dim summaries As New List(Of String)
+        Dim copilots As New List(Of String)
         Dim messages As List(Of String) = Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
                 Click(log.ToolBar1, log.btnAddNew)
                 log.cmbReg.SelectedItem = "ZS-SEA"
                 log.cmbCapacity.SelectedItem = "P1"
+                log.cmbCoP.Text = "Jim"
                 log.txtRoute.Text = "FAGC-FALA"
                 log.txtDay.Text = "1.5"
                 Click(log.ToolBar1, log.btnSaveR)
                 summaries.Add(log.lblSummary.Text)
+                copilots.Add(strDlookup("strCoPilot", "tblLogtxt"))
                 log.tbCntrl.SelectedIndex = 1
                 log.lstView.Items(0).Selected = True
                 log.txtNight.Text = "0.7"
+                log.cmbCoP.Text = ""
                 Click(log.ToolBar1, log.btnSaveR)
                 summaries.Add(log.lblSummary.Text)
+                copilots.Add(strDlookup("strCoPilot", "tblLogtxt"))
                 log.tbCntrl.SelectedIndex = 1
                 log.lstView.Items(0).Selected = True
                 Click(log.ToolBar1, log.btnDel)
@@ -34,6 +39,16 @@ Public Class LogbookTests
             End Sub)
         Assert.Equal({"Logbook entry updated succesfully.", "Logbook entry updated succesfully.", "eLogbook entry deleted"}, messages)
         Assert.Equal({"eLogbook - 1.5 Hrs [1 Entries]", "eLogbook - 2.2 Hrs [1 Entries]", "eLogbook - No Entries / 0.0 Hours"}, summaries)
+        Assert.Equal({"Jim", ""}, copilots)
+    End Sub
+
+    <Fact>
+    Public Sub EntriesWithoutFlightTimeTotalNoHours()
+        StartProgram()
+        Entry("11 Mar 2020", "ZS-SEA", "P1", "B-C", "Null")
+        Dim strSummary As String = Nothing
+        Assert.Empty(Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick, Sub(log) strSummary = log.lblSummary.Text))
+        Assert.Equal("eLogbook - No Entries / 0.0 Hours", strSummary)
     End Sub
 
     <Fact>
@@ -75,9 +90,13 @@ Public Class LogbookTests
                 seats.Add(log.cmbCommander.Text & "/" & log.cmbCoP.Text)
                 log.cmbReg.SelectedItem = "ZS-SEA"
                 seats.Add(log.cmbCapacity.Text & "/" & log.cmbCoP.Text)
+                ' A registration typed in that is not in the register yet.
+                log.cmbReg.Text = "ZS-NEW"
+                log.cmbCapacity.SelectedItem = "P1"
+                seats.Add(log.cmbCommander.Text & "/" & log.cmbCoP.Text)
             End Sub)
-        Assert.Equal({"You must first select a registration.", "You cannot be P3 on a single engine aircraft.", "This is a single engine aircraft and cannot be P2 or P3."}, messages)
-        Assert.Equal({"", "Self/", "/Self", "/"}, seats)
+        Assert.Equal({"You must first select a registration.", "You cannot be P2 or P3 on a single engine aircraft.", "This is a single engine aircraft and cannot be P2 or P3."}, messages)
+        Assert.Equal({"", "Self/", "/Self", "/", "Self/"}, seats)
     End Sub
 
     <Fact>
@@ -85,15 +104,21 @@ Public Class LogbookTests
         StartProgram()
         Entry("10 Mar 2020", "ZS-SEA", "P1", "A-B", "1")
         Entry("11 Mar 2020", "ZS-SEA", "P1", "B-C", "Null")
+        Entry("12 Mar 2020", "ZS-SEA", "P1", "C-D", "1")
         Dim listed As New List(Of String)
         Dim messages As List(Of String) = Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
+                log.btnLast.PerformClick()
                 Click(log.ToolBar1, log.btnVerify)
                 listed.AddRange(log.lstView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text))
                 listed.Add(log.tbCntrl.SelectedTab.Text)
+                ' Navigation walks the shorter list from its start.
+                log.tbCntrl.SelectedIndex = 0
+                log.btnNavNext.PerformClick()
+                listed.Add(log.txtRoute.Text)
             End Sub)
         Assert.Equal({"There are 1 records that are irregular - no times entered"}, messages)
-        Assert.Equal({"B-C", "Logbook entries"}, listed)
+        Assert.Equal({"B-C", "Logbook entries", "B-C"}, listed)
     End Sub
 
     <Fact>
@@ -130,6 +155,7 @@ Public Class LogbookTests
         Aircraft("ZS-SEA", False)
         sqlDB("UPDATE tblAdmin SET blnHrsMin = True")
         Dim shown As String = Nothing
+        Dim messages As List(Of String) = Nothing
         Opened(Of frmLogbook)(AddressOf New frmMain().mnuLogEntries.PerformClick,
             Sub(log)
                 Click(log.ToolBar1, log.btnAddNew)
@@ -137,11 +163,19 @@ Public Class LogbookTests
                 log.cmbCapacity.SelectedItem = "P1"
                 log.txtDay.Text = "1:30"
                 log.txtNight.Text = "0:45"
-                Click(log.ToolBar1, log.btnSaveR)
+                ' Whole hours with no minutes are refused with a message, not a crash.
+                log.txtIFR.Text = "1"
+                messages = Modal(Sub() Click(log.ToolBar1, log.btnSaveR))
                 log.btnLast.PerformClick()
                 shown = log.txtDay.Text & " " & log.txtNight.Text
             End Sub)
         Assert.Equal("1:30 0:45", shown)
         Assert.Equal("2.25", strDlookup("dblFltTime", "tblLogtxt"))
+        Assert.Equal({"Format error", "Logbook entry updated succesfully."}, messages)
+    End Sub
+
+    <Fact>
+    Public Sub JulianDayNumberCountsWholeDays()
+        Assert.Equal(2460385L, Julian_days(24, 3, 15))
     End Sub
 End Class

@@ -101,13 +101,53 @@ Public Class ReportsTests
     <Fact>
     Public Sub ClassFilterLeavesOtherClassesOut()
         Fleet()
+        sqlDB("INSERT INTO tblAircraft (strRegistration, strType, strClass, blnMulti) VALUES ('ZS-SEP', 'C172', 'Seaplane', 0)")
         AddFlight("10 Mar 2024", "ZS-ABC", "P1", 2)
+        AddFlight("11 Mar 2024", "ZS-SEP", "P1", 1)
         AddFlight("12 Mar 2024", "ZS-HEL", "P1", 1.2)
         AddBIF("R44", "Helicopter", 50)
+        AddBIF("C172", "Landplane", 100)
         Dim strLogbook As String = ShowReport(New frmMain().mnuLogbookReport, "1 Mar 2024", "31 Mar 2024", {"Helicopter"})
-        Assert.Equal({"ZS-ABC"}, Column(strLogbook, "strRegistration"))
+        Assert.Equal({"ZS-ABC", "ZS-SEP"}, Column(strLogbook, "strRegistration"))
         Dim strCareer As String = ShowReport(New frmMain().mnuCareer, Nothing, Nothing, {"Helicopter"})
-        Assert.Equal({"C172"}, Column(strCareer, "strType"))
+        ' The C172 flown in two classes has a row for each; its brought-forward hours count once.
+        Assert.Equal({"C172", "C172"}, Column(strCareer, "strType"))
+        Assert.Equal({"102", "1"}, Column(strCareer, "SumOfP1_Day_SE"))
+    End Sub
+
+    <Fact>
+    Public Sub LogbookPrintoutCarriesFractionalTotalsUnderACommaCulture()
+        Fleet()
+        AddFlight("10 Jan 2024", "ZS-ABC", "P1", 1.5)
+        AddFlight("10 Mar 2024", "ZS-ABC", "P1", 2)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim comma As Globalization.CultureInfo = DirectCast(culture.Clone(), Globalization.CultureInfo)
+        comma.NumberFormat.NumberDecimalSeparator = ","
+        comma.NumberFormat.NumberGroupSeparator = " "
+        Threading.Thread.CurrentThread.CurrentCulture = comma
+        Dim strShown As String
+        Try
+            strShown = ShowReport(New frmMain().mnuLogbookReport, "1 Mar 2024", "31 Mar 2024", {})
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+        Assert.Equal({"1,5"}, Column(strShown, "ST_P1_Day_SE"))
+    End Sub
+
+    <Fact>
+    Public Sub PeriodSummaryIsExportedInTheLayoutShown()
+        Fleet()
+        AddFlight("10 Mar 2024", "ZS-ABC", "P1", 2)
+        sqlDB("INSERT INTO tblBIF (datDate, strType, strClass, blnMulti, BI_Picus_day_SE) VALUES (#1 Jan 2020#, 'C172', 'Landplane', 0, 5)")
+        AddBIF("R22", "Helicopter", 10)
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "period.doc")
+        Dim messages As List(Of String) = Nothing
+        Dim strShown As String = ShowReport(New frmMain().mnuPeriod, "1 Mar 2024", "31 Mar 2024", {},
+            Sub(r) messages = Modal(Sub() Click(r.ToolBar1, r.btnExport), Nothing, Sub(d) ChooseFile(d, strFile)))
+        Assert.Equal({"Report has been successfully saved."}, messages)
+        Assert.StartsWith("rptCareer_Picus.rpt", strShown)
+        Assert.StartsWith("rptCareer_Picus.rpt", File.ReadAllText(strFile))
+        File.Delete(strFile)
     End Sub
 
     <Fact>
@@ -192,8 +232,11 @@ Public Class ReportsTests
     <Fact>
     Public Sub RenewalWithoutOwnerOrLicenceIsRefused()
         StartProgram()
+        sqlDB("UPDATE tblAdmin SET strID = '750312'")
         Dim messages As List(Of String) = Opened(Of frmCAA)(AddressOf New frmMain().mnuCAA.PerformClick, Sub(f) f.Close())
         Assert.Equal({"You cannot run this report until you have entered your name and license number under the Setup section."}, messages)
+        ' The refused form saves nothing over the stored details.
+        Assert.Equal("750312", strDlookup("strID", "tblAdmin"))
     End Sub
 
     <Fact>
@@ -218,9 +261,13 @@ Public Class ReportsTests
                 End If
             End Sub)
         Assert.Equal({"Report has been successfully saved.", "Report has been successfully saved."}, messages)
+        Assert.Equal({"Report has been successfully saved."}, Opened(Of frmReports)(AddressOf New frmMain().mnuCAApage2.PerformClick,
+            Sub(r) Click(r.ToolBar1, r.btnExport), Sub(d) ChooseFile(d, Path.Combine(strFolder, "3.doc"))))
         Dim strFirst As String = File.ReadAllText(Path.Combine(strFolder, "1.doc"))
         Dim strSecond As String = File.ReadAllText(Path.Combine(strFolder, "2.doc"))
+        Dim strPage2 As String = File.ReadAllText(Path.Combine(strFolder, "3.doc"))
         Directory.Delete(strFolder, True)
+        Assert.StartsWith("rptCAApage2.rpt", strPage2)
         Assert.StartsWith("rptLicence.rpt", strFirst)
         Assert.StartsWith("rptLicence22.rpt", strSecond)
         Assert.Contains("A Pilot", strSecond)
