@@ -466,8 +466,9 @@ Public Class frmBIF
             If IsDBNull(oRd.Item("BI_Instructor")) = False Then txtInstruct.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Instructor")), 1))
             If IsDBNull(oRd.Item("BI_Simulator")) = False Then txtSim.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_Simulator")), 1))
             If IsDBNull(oRd.Item("BI_IFR")) = False Then txtIFR.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_IFR")), 1))
-            ' A single-engine record shows its SE columns and a multi-engine one its ME columns;
-            ' both sets are stored, the unused one as zeros, and they share the boxes.
+            ' A single-engine record shows its SE columns and a multi-engine one its ME columns. The
+            ' two sets share the boxes, and the unused set may hold zeros, as a record taken in
+            ' from an earlier eLogbook does.
             If Not oRd.Item("blnMulti") Then
                 If IsDBNull(oRd.Item("BI_P1_Day_SE")) = False Then txtBI_P1_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P1_Day_SE")), 1))
                 If IsDBNull(oRd.Item("BI_P2_Day_SE")) = False Then txtBI_P2_Day.Text = IBstr(Math.Round(CDbl(oRd.Item("BI_P2_Day_SE")), 1))
