@@ -1368,12 +1368,12 @@ ErrorHandler:
 
     End Sub
 
-    Private Sub datExpiryDate_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles datExpiry.TextChanged
+    Private Sub datExpiry_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles datExpiry.TextChanged
 
     End Sub
 
 
-    Private Sub DateTimePicker1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cal7.ValueChanged
+    Private Sub Cal7_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cal7.ValueChanged
         datIssued.Text = Cal7.Value.ToString("dd MMM yyyy")
     End Sub
 End Class

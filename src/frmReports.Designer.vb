@@ -22,7 +22,7 @@ Partial Class frmReports
     Friend WithEvents btnExport As System.Windows.Forms.ToolBarButton
     Friend WithEvents btnExit As System.Windows.Forms.ToolBarButton
     Friend WithEvents btnPrevious As System.Windows.Forms.ToolBarButton
-    Friend WithEvents btnNExt As System.Windows.Forms.ToolBarButton
+    Friend WithEvents btnNext As System.Windows.Forms.ToolBarButton
     Friend WithEvents ContextMenu1 As System.Windows.Forms.ContextMenu
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
@@ -48,7 +48,7 @@ Partial Class frmReports
         Me.btnZoom = New System.Windows.Forms.ToolBarButton()
         Me.btnExport = New System.Windows.Forms.ToolBarButton()
         Me.btnPrevious = New System.Windows.Forms.ToolBarButton()
-        Me.btnNExt = New System.Windows.Forms.ToolBarButton()
+        Me.btnNext = New System.Windows.Forms.ToolBarButton()
         Me.btnExit = New System.Windows.Forms.ToolBarButton()
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.ContextMenu1 = New System.Windows.Forms.ContextMenu()
@@ -66,7 +66,7 @@ Partial Class frmReports
         '
         'ToolBar1
         '
-        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.btnPrint, Me.btnRefresh, Me.btnZoom, Me.btnExport, Me.btnPrevious, Me.btnNExt, Me.btnExit})
+        Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.btnPrint, Me.btnRefresh, Me.btnZoom, Me.btnExport, Me.btnPrevious, Me.btnNext, Me.btnExit})
         Me.ToolBar1.ButtonSize = New System.Drawing.Size(72, 39)
         Me.ToolBar1.DropDownArrows = True
         Me.ToolBar1.ImageList = Me.ImageList1
@@ -111,12 +111,12 @@ Partial Class frmReports
         Me.btnPrevious.Text = "Previous"
         Me.btnPrevious.ToolTipText = "Show the previous page of the report"
         '
-        'btnNExt
+        'btnNext
         '
-        Me.btnNExt.ImageIndex = 3
-        Me.btnNExt.Name = "btnNExt"
-        Me.btnNExt.Text = "Next"
-        Me.btnNExt.ToolTipText = "Show the next page of the report"
+        Me.btnNext.ImageIndex = 3
+        Me.btnNext.Name = "btnNext"
+        Me.btnNext.Text = "Next"
+        Me.btnNext.ToolTipText = "Show the next page of the report"
         '
         'btnExit
         '

@@ -210,7 +210,7 @@ ErrorHandler:
 
         ElseIf e.Button Is btnRefresh Then
             xTal.RefreshReport()
-        ElseIf e.Button Is btnNExt Then
+        ElseIf e.Button Is btnNext Then
             xTal.ShowNextPage()
 
         ElseIf e.Button Is btnPrevious Then

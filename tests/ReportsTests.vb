@@ -169,7 +169,7 @@ Public Class ReportsTests
             Sub(r)
                 ' The viewer lies in the window under the toolbar, whatever the window's place on the screen.
                 Assert.True(r.ClientRectangle.Contains(r.xTal.Bounds) AndAlso r.xTal.Top >= r.ToolBar1.Bottom, r.xTal.Bounds.ToString())
-                Click(r.ToolBar1, r.btnNExt)
+                Click(r.ToolBar1, r.btnNext)
                 pages.Add(r.xTal.Controls(0).Text)
                 Click(r.ToolBar1, r.btnPrevious)
                 pages.Add(r.xTal.Controls(0).Text)
