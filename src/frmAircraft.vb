@@ -84,7 +84,7 @@ Public Class frmAircraft
             chkRetract.Checked = rdr("blnRetractable")
             chkTailwheel.Checked = rdr("blnTailwheel")
             chkArchive.Checked = rdr("blnArchive")
-            ToolBar1.Buttons(1).Enabled = True
+            btnDeleteRecord.Enabled = True
         End If
         rdr.Close()
         NOCHECK = False
@@ -102,8 +102,8 @@ Public Class frmAircraft
         chkRetract.Checked = False
         chkTailwheel.Checked = False
         chkArchive.Checked = False
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = False
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = False
         NOCHECK = False
     End Sub
 
@@ -112,8 +112,8 @@ Public Class frmAircraft
     ''' </summary>
     Private Sub txtReg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtReg.TextChanged, txtMake.TextChanged, txtType.TextChanged, cmbClass.TextChanged, cmbEngine.TextChanged, chkMulti.CheckedChanged, chkRetract.CheckedChanged, chkTailwheel.CheckedChanged, chkArchive.CheckedChanged
         If NOCHECK Then Exit Sub
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = True
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = True
     End Sub
 
     ''' <summary>

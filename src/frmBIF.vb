@@ -26,9 +26,9 @@ Public Class frmBIF
             lblNavLocation.Text = Nothing
             ' q = 0 marks no current record. Next or Prev then moves to position 1.
             q = 0
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(1).Enabled = False
-            ToolBar1.Buttons(2).Enabled = False
+            btnAddNew.Enabled = True
+            btnDeleteRecord.Enabled = False
+            btnSave.Enabled = False
         ElseIf e.Button Is btnDeleteRecord Then
             DeleteRecord()
         ElseIf e.Button Is btnSave Then
@@ -104,9 +104,9 @@ Public Class frmBIF
         ' These lines must stay last. Clearing the boxes above fires their change handlers, which
         ' can enable Save when NOCHECK is False. Buttons 0, 1 and 2 are New, Delete and Save, in
         ' the order they were added to the toolbar.
-        ToolBar1.Buttons(0).Enabled = False
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = False
+        btnAddNew.Enabled = False
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = False
     End Sub 'clear entry screen on new
 
     Private Function bindBif() As Boolean
@@ -550,9 +550,9 @@ Public Class frmBIF
 
             ' A freshly loaded record can be deleted or replaced by New. Save stays off until a
             ' field changes.
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(1).Enabled = True
-            ToolBar1.Buttons(2).Enabled = False
+            btnAddNew.Enabled = True
+            btnDeleteRecord.Enabled = True
+            btnSave.Enabled = False
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Fill in controls module")
@@ -695,9 +695,9 @@ Public Class frmBIF
     ''' reloaded.
     ''' </summary>
     Private Sub SetToolBar()
-        ToolBar1.Buttons(0).Enabled = True
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = True
+        btnAddNew.Enabled = True
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = True
     End Sub 'set toolbar on change
 
     Private Sub txtBI_Picus_Day_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBI_Picus_Day.TextChanged

@@ -51,9 +51,8 @@ Public Class frmCoPilots
         ProcessFilter()
     End Sub
     Private Sub ProcessFilter()
-        ' Buttons(3) is btnFilter, which comes fourth in the toolbar's AddRange order. Pushed
-        ' means archived rows are hidden.
-        If ToolBar1.Buttons(3).Pushed = False Then
+        ' btnFilter pushed means archived rows are hidden.
+        If btnFilter.Pushed = False Then
             ' Clear the search box before building sql, for the same reason as in the delete
             ' branch.
             txtFilter.Text = Nothing
@@ -143,9 +142,9 @@ Public Class frmCoPilots
         chkArchive.Checked = False
         ' Buttons 0, 1 and 2 are New, Delete and Save. They are disabled after the fields are
         ' cleared, because clearing fires the TextChanged handlers that enable Save.
-        ToolBar1.Buttons(0).Enabled = False
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = False
+        btnAddNew.Enabled = False
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = False
 
     End Sub
 
@@ -235,8 +234,8 @@ Public Class frmCoPilots
         ClearControls()
         ' After a record loads, New and Delete are enabled. Save stays disabled until a field is
         ' edited.
-        ToolBar1.Buttons(0).Enabled = True
-        ToolBar1.Buttons(1).Enabled = True
+        btnAddNew.Enabled = True
+        btnDeleteRecord.Enabled = True
         strSql = "SELECT tblCoPilots.strName, * FROM tblCoPilots WHERE strName  = '" & Replace(strName, "'", "''") & "' "
         cmd = New OleDbCommand(strSql, cn)
         Try
@@ -285,28 +284,28 @@ Public Class frmCoPilots
 
     Private Sub txtName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtName.TextChanged
         If NOCHECK = False Then
-            ToolBar1.Buttons(1).Enabled = False
-            ToolBar1.Buttons(2).Enabled = True
+            btnDeleteRecord.Enabled = False
+            btnSave.Enabled = True
         End If
     End Sub
 
     Private Sub txtTel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTel.TextChanged
         If NOCHECK = False Then
-            ToolBar1.Buttons(1).Enabled = False
-            ToolBar1.Buttons(2).Enabled = True
+            btnDeleteRecord.Enabled = False
+            btnSave.Enabled = True
         End If
     End Sub
 
     Private Sub txtNotes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNotes.TextChanged
         If NOCHECK = False Then
-            ToolBar1.Buttons(1).Enabled = False
-            ToolBar1.Buttons(2).Enabled = True
+            btnDeleteRecord.Enabled = False
+            btnSave.Enabled = True
         End If
     End Sub
 
     Private Sub chkArchive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkArchive.CheckedChanged
         If NOCHECK = False Then
-            ' These are the same buttons as Buttons(1) and Buttons(2), looked up by their names.
+            ' btnDeleteRecord and btnSave, looked up by their names.
             ToolBar1.Buttons("btnDeleteRecord").Enabled = False
             ToolBar1.Buttons("btnSave").Enabled = True
         End If

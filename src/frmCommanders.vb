@@ -67,7 +67,7 @@ Public Class frmCommanders
     ''' </summary>
     Private Sub ProcessFilter()
         'as button state has already been pushed, act accordingly
-        If Not ToolBar1.Buttons(3).Pushed Then
+        If Not btnFilter.Pushed Then
             txtFilter.Text = Nothing
             sql = "SELECT tblCommanders.strName, tblCommanders.strTel,tblCommanders.strNotes, tblCommanders.blnArchive, * FROM tblCommanders ORDER BY tblCommanders.strName"
             bindCommanders(sql)
@@ -167,9 +167,9 @@ Public Class frmCommanders
         txtOrgName.Text = Nothing
         chkArchive.Checked = False
         ' Disables New, Delete and Save until a record is picked or edited.
-        ToolBar1.Buttons(0).Enabled = False
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = False
+        btnAddNew.Enabled = False
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = False
     End Sub
 
     Private Sub txtFilter_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFilter.TextChanged
@@ -194,8 +194,8 @@ Public Class frmCommanders
         If NOCHECK Then
             Exit Sub
         End If
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = True
+        btnDeleteRecord.Enabled = False
+        btnSave.Enabled = True
     End Sub
 
     ''' <summary>
@@ -287,8 +287,8 @@ Public Class frmCommanders
         ' Enable New and Delete after clearing. Save stays off until the user edits, because
         ' NOCHECK hides the fill below.
         ClearControls()
-        ToolBar1.Buttons(0).Enabled = True
-        ToolBar1.Buttons(1).Enabled = True
+        btnAddNew.Enabled = True
+        btnDeleteRecord.Enabled = True
         Dim strSQL As String = "SELECT tblCommanders.strName, * FROM tblCommanders WHERE strName  = '" & strname & "' "
         cmd = New OleDb.OleDbCommand(strSQL, cn)
         Try
@@ -336,8 +336,8 @@ Public Class frmCommanders
 
     Private Sub lstview_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lstview.KeyDown
         On Error GoTo err_lstview_KeyDown
-        ' Like the Delete button (1), the key deletes only a captain loaded and not edited since.
-        If e.KeyCode = Keys.Delete And ToolBar1.Buttons(1).Enabled Then
+        ' Like the Delete button, the key deletes only a captain loaded and not edited since.
+        If e.KeyCode = Keys.Delete And btnDeleteRecord.Enabled Then
             ' With nothing selected this index raises, the handler shows the message, and no
             ' delete runs.
             Dim x As String = lstview.SelectedItems(0).ToString

@@ -44,8 +44,8 @@ Partial Public Class frmLogbook
             ' set.
             m_picker.Value = Today
 
-            ToolBar1.Buttons(0).Enabled = False
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = False
+            btnSaveR.Enabled = True
             lblNavLocation.Text = Nothing
             AnewRecord()
         ElseIf e.Button Is btnDel Then
@@ -64,9 +64,9 @@ Partial Public Class frmLogbook
             MsgBox("eLogbook entry deleted", MsgBoxStyle.Information, "Deleted")
 
             ' No record is shown after the delete, so only New stays enabled.
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(1).Enabled = False
-            ToolBar1.Buttons(2).Enabled = False
+            btnAddNew.Enabled = True
+            btnDel.Enabled = False
+            btnSaveR.Enabled = False
         ElseIf e.Button Is btnSaveR Then
             ' Required fields are checked first so an incomplete entry never reaches UpdateDB.
             If Not CheckValidity() Then Exit Sub
@@ -442,16 +442,15 @@ L1:
         txtID.Text = Nothing
         chkPending.Checked = False
 
-        ' Button indexes follow the toolbar order: 0 New, 1 Delete, 2 Save, 3 Verify, 4 Exit.
-        ToolBar1.Buttons(0).Enabled = False
-        ToolBar1.Buttons(1).Enabled = False
-        ToolBar1.Buttons(2).Enabled = False
+        btnAddNew.Enabled = False
+        btnDel.Enabled = False
+        btnSaveR.Enabled = False
         NOCHECK = False
     End Sub
 
     Private Sub m_picker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_picker.ValueChanged
 
-        If tbCntrl.SelectedIndex = 0 Then ToolBar1.Buttons(2).Enabled = False
+        If tbCntrl.SelectedIndex = 0 Then btnSaveR.Enabled = False
         txtDate.Text = m_picker.Value.ToString("dd MMM yyyy")
 
     End Sub
@@ -592,9 +591,9 @@ L1:
             ' Filling the boxes above fires their change handlers, which enable Save. The
             ' buttons are therefore set only after all values are in place: New and Delete on,
             ' Save off until the user edits.
-            ToolBar1.Buttons(2).Enabled = False
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(1).Enabled = True
+            btnSaveR.Enabled = False
+            btnAddNew.Enabled = True
+            btnDel.Enabled = True
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Fill in controls module (Change Index)")
         Finally
@@ -836,8 +835,8 @@ L1:
 
         If tbCntrl.SelectedIndex = 0 Then
             ' Any edit on the entry tab enables New and Save; Delete is left as it is.
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
@@ -899,115 +898,115 @@ L1:
 
         End Select
 
-        ToolBar1.Buttons(0).Enabled = True
-        ToolBar1.Buttons(2).Enabled = True
+        btnAddNew.Enabled = True
+        btnSaveR.Enabled = True
 
     End Sub
 
     Private Sub cmbCommander_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCommander.SelectedIndexChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub cmbCoP_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCoP.SelectedIndexChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtDay_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDay.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
         AutoInstruct()
     End Sub
 
     Private Sub txtNight_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNight.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
         AutoInstruct()
     End Sub
 
     Private Sub txtIFR_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtIFR.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtSim_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSim.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtInstruct_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtInstruct.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtApproaches_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtApproaches.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtDayLdg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDayLdg.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtNightLdg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNightLdg.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtNavAids_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNavAids.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtPlace_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPlace.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub chkPending_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPending.CheckedChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtRoute_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRoute.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
     Private Sub txtNotes_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtNotes.TextChanged
         If tbCntrl.SelectedIndex = 0 Then
-            ToolBar1.Buttons(0).Enabled = True
-            ToolBar1.Buttons(2).Enabled = True
+            btnAddNew.Enabled = True
+            btnSaveR.Enabled = True
         End If
     End Sub
 
@@ -1023,8 +1022,8 @@ L1:
             cmbCapacity.Text = Nothing
             cmbCoP.Text = Nothing
         End If
-        ToolBar1.Buttons(0).Enabled = True
-        ToolBar1.Buttons(2).Enabled = True
+        btnAddNew.Enabled = True
+        btnSaveR.Enabled = True
     End Sub
 
     ''' <summary>

@@ -67,7 +67,7 @@ Public Class CrewTests
                 f.lstview.Items(1).Selected = True
                 f.lstview.Items(1).Selected = False
                 f.txtTel.Text = "555"
-                seen.Add(f.ToolBar1.Buttons(2).Enabled)
+                seen.Add(f.btnSave.Enabled)
                 ' Baker picked and the name box edited to Able: the Delete key deletes no one.
                 f.lstview.Items(1).Selected = True
                 f.txtName.Text = "Able"
@@ -91,7 +91,7 @@ Public Class CrewTests
                 f.lstView.Items(0).Selected = True
                 f.lstView.Items(0).Selected = False
                 f.txtTel.Text = "555"
-                blnSave = f.ToolBar1.Buttons(2).Enabled
+                blnSave = f.btnSave.Enabled
             End Sub)
         Assert.Equal({"No records could be found", "CoPilot details updated."}, messages)
         Assert.True(blnSave)
