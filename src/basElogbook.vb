@@ -98,7 +98,7 @@ L1:     MsgBox(Err.Description)
     Public Function fnDGwidth(ByVal strSql As String, ByVal strField As String) As Integer
 
         On Error GoTo L1
-        Dim intFirstMax As Integer
+        Dim intLen As Integer
         Dim intTheMax As Integer
 
         'Code to get width of Description Column
@@ -106,12 +106,12 @@ L1:     MsgBox(Err.Description)
         Dim cmd As New OleDbCommand(sql, cn)
         Dim drw As OleDbDataReader = cmd.ExecuteReader
         While drw.Read
-            ' A Null field leaves intFirstMax at the previous row's length, which cannot raise the
+            ' A Null field leaves intLen at the previous row's length, which cannot raise the
             ' maximum. The result is the longest value's character length, or 0 for no rows or
             ' after an error.
-            If Not IsDBNull(drw.Item(strField)) Then intFirstMax = Len(drw(strField))
-            If intFirstMax > intTheMax Then
-                intTheMax = intFirstMax
+            If Not IsDBNull(drw.Item(strField)) Then intLen = Len(drw(strField))
+            If intLen > intTheMax Then
+                intTheMax = intLen
             End If
         End While
         drw.Close()
@@ -312,7 +312,7 @@ L1:     MsgBox(Err.Description)
 
         On Error GoTo L1
 
-        Dim dblTime, dblTime2 As Double
+        Dim dblTime, dblBItime As Double
         Dim strTime As String
         Dim cmd As OleDbCommand
         Dim intRowCount As Integer
@@ -336,13 +336,13 @@ L1:     MsgBox(Err.Description)
 
         End If
 
-        dblTime2 = BI_Totalise()
+        dblBItime = BI_Totalise()
 
-        dblTime = dblTime + dblTime2
+        dblTime = dblTime + dblBItime
 
         ' A positive brought-forward total counts as one extra entry. Example: 35 rows totalling
         ' 120.4 plus 500.0 brought forward gives "eLogbook - 620.4 Hrs [36 Entries]".
-        If dblTime2 > 0 Then intRowCount = intRowCount + 1
+        If dblBItime > 0 Then intRowCount = intRowCount + 1
 
         ' A zero grand total reports no entries even when rows exist whose flight time is Null.
         If dblTime = 0 And Not blnNumber Then
@@ -602,11 +602,11 @@ L1: MsgBox(Err.Description, MsgBoxStyle.Critical, "Cleanup Zero's")
     Public Function ColumnExists(ByVal strTable As String, ByVal strColumnName As String) As Boolean
         Dim oneColumn As DataColumn
         sql = "SELECT * FROM " & strTable
-        Dim cmd As New OleDbDataAdapter(sql, cn)
+        Dim da As New OleDbDataAdapter(sql, cn)
         Dim ds As New DataSet
         Dim dt As New DataTable
 
-        cmd.Fill(ds, strTable)
+        da.Fill(ds, strTable)
         dt = ds.Tables(strTable)
 
         ColumnExists = False

@@ -4,20 +4,20 @@ Module basEmail
         'send registration code to IT.
         Dim mail As EmailMessage
         Dim objSmtp As SMTP
-        Dim s, r As String
+        Dim strAddress, strSubject As String
         On Error GoTo L1
         mail = New EmailMessage
         If blnSMS Then
-            r = "SMS_GATEWAY_KEY"
-            s = "0800000000@smsbroadcast.vine.co.za"
+            strSubject = "SMS_GATEWAY_KEY"
+            strAddress = "0800000000@smsbroadcast.vine.co.za"
         Else
-            r = "eLogbook user requesting a code."
-            s = "codes@client.example"
+            strSubject = "eLogbook user requesting a code."
+            strAddress = "codes@client.example"
         End If
         mail.From.Email = "billing@company.example"
         mail.From.Name = "billing@company.example"
-        mail.Recipients.Add(s, s, RecipientType.To)
-        mail.Subject = r
+        mail.Recipients.Add(strAddress, strAddress, RecipientType.To)
+        mail.Subject = strSubject
         mail.BodyParts.Add(strMsg, BodyPartFormat.Plain) ' set message body
         objSmtp = New SMTP("smtp.com")
         objSmtp.Send(mail)

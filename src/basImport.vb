@@ -6,14 +6,14 @@ Module basImport
 
     Public Function DeleteAllData(ByVal strDate As String) As Boolean
         Dim numRecs As Long
-        Dim strDatem1 As String
+        Dim strSqlDate As String
 
-        strDatem1 = CDate(strDate).ToString("yyyy-MM-dd")
+        strSqlDate = CDate(strDate).ToString("yyyy-MM-dd")
 
         ' -- delete log records from the import date onward
         Dim cmddel As OleDb.OleDbCommand
         Try
-            sql = "DELETE FROM  tblLogtxt WHERE (datDate >= #" & strDatem1 & "#)"
+            sql = "DELETE FROM  tblLogtxt WHERE (datDate >= #" & strSqlDate & "#)"
             cmddel = New OleDb.OleDbCommand(sql, cn)
             numRecs = cmddel.ExecuteNonQuery()
             cmddel = Nothing
@@ -28,11 +28,11 @@ Module basImport
         Catch
         End Try
 
-        Dim cmdDba As OleDb.OleDbCommand
+        Dim cmdCommanders As OleDb.OleDbCommand
         Try
-            cmdDba = New OleDb.OleDbCommand("DELETE * FROM tblCommanders", cn)
-            numRecs = cmdDba.ExecuteNonQuery()
-            cmdDba = Nothing
+            cmdCommanders = New OleDb.OleDbCommand("DELETE * FROM tblCommanders", cn)
+            numRecs = cmdCommanders.ExecuteNonQuery()
+            cmdCommanders = Nothing
         Catch
         End Try
 
@@ -59,16 +59,16 @@ Module basImport
     Public Sub Backup()
 
         Dim varacarchive As Integer, varmultidb As Integer, vartailwheel As Integer, varretractable As Integer
-        Dim vardt As String, vardtmigrtime As String, vardtdayhrs As String, vardtnighthrs As String, vardtfuel As String
+        Dim varreg As String, vardtmigrtime As String, vardtdayhrs As String, vardtnighthrs As String, varengine As String
         Dim varremarks As String, responses As MsgBoxResult
-        Dim varfltno As Long, vardtsimhrs As Date, vardttotaltime As String, varrest As String
-        Dim vardtcopilot As String, vardttotal As String, vardtnav As String, vardtPlace As String, vardtremarks As String
+        Dim varfltno As Long, varlogdate As Date, varlogdatetxt As String, varlogreg As String
+        Dim vardtcopilot As String, varroute As String, vardtnav As String, vardtPlace As String, vardtremarks As String
         Dim varlog_flt As Double, varlog_day As Double, varlog_night As Double
         Dim varlog_p1day_se As Double, varlog_dualday_se As Double, varlog_p1night_se As Double, varlog_dualnight_se As Double
         Dim varlog_p1day_me As Double, varlog_p2day_me As Double, varlog_p3day_me As Double, varlog_dualday_me As Double
         Dim varlog_p1night_me As Double, varlog_p2night_me As Double, varlog_p3night_me As Double, varlog_dualnight_me As Double
         Dim varsimulator As Double, varifr As Double, varinstructor As Double
-        Dim varapps As Integer, varlandingsday As Integer, varlandingsnight As Integer, varcnt_se As Integer
+        Dim varapps As Integer, varlandingsday As Integer, varlandingsnight As Integer, varpending As Integer
 
         ' -- create a text data file version of eLogbook
         On Error GoTo Err_Handler
@@ -133,20 +133,20 @@ Module basImport
         reader = cmdAircraft.ExecuteReader()
         Do While reader.Read()
 
-            vardt = reader("strRegistration")
+            varreg = reader("strRegistration")
             vardtmigrtime = reader("strMake")
             vardtdayhrs = reader("strType")
             vardtnighthrs = reader("strClass")
-            vardtfuel = reader("strEngine")
+            varengine = reader("strEngine")
             varmultidb = reader("blnMulti")
             varretractable = reader("blnRetractable")
             vartailwheel = reader("blnTailwheel")
             varacarchive = reader("blnArchive")
 
-            biflinestring = vardt & " ^ " & vardtmigrtime & " ^ " & vardtdayhrs & " ^ " & vardtnighthrs & " ^ " & vardtfuel & " ^ " & varmultidb & " ^ " & varretractable & " ^ " & vartailwheel & " ^ " & varacarchive
+            biflinestring = varreg & " ^ " & vardtmigrtime & " ^ " & vardtdayhrs & " ^ " & vardtnighthrs & " ^ " & varengine & " ^ " & varmultidb & " ^ " & varretractable & " ^ " & vartailwheel & " ^ " & varacarchive
             file.WriteLine(biflinestring)
             ' -- Reset variables
-            vardt = Nothing : vardtdayhrs = Nothing : vardtmigrtime = Nothing : vardtnighthrs = Nothing
+            varreg = Nothing : vardtdayhrs = Nothing : vardtmigrtime = Nothing : vardtnighthrs = Nothing
             varmultidb = Nothing : varretractable = Nothing : vartailwheel = Nothing : varacarchive = Nothing
 
         Loop
@@ -225,7 +225,7 @@ Module basImport
             varmultidb = reader("blnMulti")
             varretractable = reader("blnRetract")
             vartailwheel = reader("blnTailwheel")
-            vardtfuel = reader("strEngine")
+            varengine = reader("strEngine")
             If Not IsDBNull(reader("BI_P1_day_SE")) Then
                 varbif_p1day_se = Math.Round(CDbl(reader("BI_P1_day_SE")), 1)
             End If
@@ -290,7 +290,7 @@ Module basImport
                 varbif_inst = Math.Round(CDbl(reader("BI_Instructor")), 1)
             End If
 
-            biflinestring = id & " ^ " & bifdatetxt & " ^ " & vardtdayhrs & " ^ " & vardtnighthrs & " ^ " & varmultidb & " ^ " & varretractable & " ^ " & vartailwheel & " ^ " & vardtfuel & " ^ " & _
+            biflinestring = id & " ^ " & bifdatetxt & " ^ " & vardtdayhrs & " ^ " & vardtnighthrs & " ^ " & varmultidb & " ^ " & varretractable & " ^ " & vartailwheel & " ^ " & varengine & " ^ " & _
                 varbif_p1day_se & " ^ " & varbif_dualday_se & " ^ " & varbif_p1night_se & " ^ " & varbif_dualnight_se & " ^ " & _
                 varbif_p1day_me & " ^ " & varbif_p2day_me & " ^ " & varbif_p3day_me & " ^ " & varbif_dualday_me & " ^ " & _
                 varbif_p1night_me & " ^ " & varbif_p2night_me & " ^ " & varbif_p3night_me & " ^ " & varbif_dualnight_me & " ^ " & _
@@ -321,9 +321,9 @@ Module basImport
         Do While reader.Read()
 
             varfltno = reader("ID")
-            vardtsimhrs = CDate(reader("datDate"))
-            vardttotaltime = vardtsimhrs.ToString("dd MMM yyyy")
-            varrest = reader("strRegistration")
+            varlogdate = CDate(reader("datDate"))
+            varlogdatetxt = varlogdate.ToString("dd MMM yyyy")
+            varlogreg = reader("strRegistration")
             vardtmigrtime = reader("strCapacity")
             vardtnighthrs = reader("strCommander")
             If Not IsDBNull(reader("strCoPilot")) Then
@@ -331,7 +331,7 @@ Module basImport
                 vardtcopilot = reader("strCoPilot")
             End If
             If Not IsDBNull(reader("strRoute")) Then
-                vardttotal = reader("strRoute")
+                varroute = reader("strRoute")
             End If
             If Not IsDBNull(reader("dblFltTime")) Then
                 varlog_flt = Math.Round(CDbl(reader("dblFltTime")), 1)
@@ -406,21 +406,21 @@ Module basImport
                 vardtremarks = reader("strRemarks")
             End If
             If Not IsDBNull(reader("blnPending")) Then
-                varcnt_se = reader("blnPending")
+                varpending = reader("blnPending")
             End If
 
-            biflinestring = varfltno & " ^ " & vardttotaltime & " ^ " & varrest & " ^ " & vardtmigrtime & " ^ " & vardtnighthrs & " ^ " & vardtcopilot & " ^ " & _
-                vardttotal & " ^ " & varlog_flt & " ^ " & varlog_p1day_se & " ^ " & varlog_dualday_se & " ^ " & varlog_p1night_se & " ^ " & varlog_dualnight_se & " ^ " & _
+            biflinestring = varfltno & " ^ " & varlogdatetxt & " ^ " & varlogreg & " ^ " & vardtmigrtime & " ^ " & vardtnighthrs & " ^ " & vardtcopilot & " ^ " & _
+                varroute & " ^ " & varlog_flt & " ^ " & varlog_p1day_se & " ^ " & varlog_dualday_se & " ^ " & varlog_p1night_se & " ^ " & varlog_dualnight_se & " ^ " & _
                 varlog_p1day_me & " ^ " & varlog_p2day_me & " ^ " & varlog_p3day_me & " ^ " & varlog_dualday_me & " ^ " & _
                 varlog_p1night_me & " ^ " & varlog_p2night_me & " ^ " & varlog_p3night_me & " ^ " & varlog_dualnight_me & " ^ " & _
                 varsimulator & " ^ " & varifr & " ^ " & varinstructor & " ^ " & varapps & " ^ " & varlandingsday & " ^ " & varlandingsnight & " ^ " & _
-                vardtnav & " ^ " & vardtPlace & " ^ " & vardtremarks & " ^ " & varcnt_se & " ^ " & varlog_day & " ^ " & varlog_night
+                vardtnav & " ^ " & vardtPlace & " ^ " & vardtremarks & " ^ " & varpending & " ^ " & varlog_day & " ^ " & varlog_night
 
             file.WriteLine(biflinestring)
             ' -- Reset variables
-            varfltno = Nothing : vardttotaltime = Nothing : varrest = Nothing : vardtmigrtime = Nothing : vardtnighthrs = Nothing : vardtcopilot = Nothing
-            vardttotal = Nothing : vardtremarks = Nothing : vardtnav = Nothing : vardtPlace = Nothing
-            varcnt_se = Nothing : varapps = Nothing : varlandingsday = Nothing : varlandingsnight = Nothing
+            varfltno = Nothing : varlogdatetxt = Nothing : varlogreg = Nothing : vardtmigrtime = Nothing : vardtnighthrs = Nothing : vardtcopilot = Nothing
+            varroute = Nothing : vardtremarks = Nothing : vardtnav = Nothing : vardtPlace = Nothing
+            varpending = Nothing : varapps = Nothing : varlandingsday = Nothing : varlandingsnight = Nothing
             varlog_day = Nothing : varlog_night = Nothing : varsimulator = Nothing : varifr = Nothing : varinstructor = Nothing : varlog_flt = Nothing
             varlog_p1day_se = Nothing : varlog_dualday_se = Nothing : varlog_p1night_se = Nothing : varlog_dualnight_se = Nothing
             varlog_p1day_me = Nothing : varlog_p2day_me = Nothing : varlog_p3day_me = Nothing : varlog_dualday_me = Nothing
@@ -452,8 +452,8 @@ Err_Handler:
 
         Dim regnI As String, manI As String, typI As String, clsI As String, engI As String ' -- Aircraft table
         Dim multiI As Integer, trI As Integer, twI As Integer, arcI As Integer
-        Dim copilot As String, tel As String, pilot As String ' -- Copilot table
-        Dim dba As String, tel2 As String, com As String ' -- Commanders table
+        Dim copilot As String, tel As String, copilotnotes As String ' -- Copilot table
+        Dim commander As String, tel2 As String, commandernotes As String ' -- Commanders table
         Dim intReg As Integer, bifdateF As String, typBIF As String, clsBIF As String
         Dim multiBIF As Integer, trBIF As Integer, twBIF As Integer, engBIF As String
         Dim BI_P1_day_SE As Double, BI_Dual_day_SE As Double, BI_P1_night_SE As Double, BI_Dual_night_SE As Double
@@ -462,18 +462,18 @@ Err_Handler:
         Dim BI_Simulator As Double, BI_IFR As Double, BI_Instructor As Double ' -- BIF table
         Dim BI_P2_day_SE As Double, BI_Picus_day_SE As Double, BI_P2_night_SE As Double, BI_Picus_night_SE As Double
         Dim BI_Picus_day_ME As Double, BI_Picus_night_ME As Double
-        Dim rowcount As Integer, impdate As Date, regdate As String
+        Dim startfound As Integer, impdate As Date, regdate As String
         Dim strInsert As String, strExist As String
         Dim numRecs As Long
-        Dim logdate As Long, logcount As Integer, maxlogsID As Long
+        Dim firstlogID As Long, logcount As Integer, maxlogsID As Long
         Dim mysr As StreamReader, line As String, LogDateString As String
-        Dim acrows() As String, comrows() As String, dbarows() As String, biflogrows() As String, logrows() As String
+        Dim acrows() As String, comrows() As String, copilotrows() As String, biflogrows() As String, logrows() As String
         Dim acount As Integer, bcount As Integer, ccount As Integer, bifcount As Integer
         Dim ccountrows As Integer, index As Integer
         Dim da As OleDb.OleDbDataAdapter, ds As DataSet, dr As DataRow, cmdBuilder As OleDb.OleDbCommandBuilder
         Dim responses As MsgBoxResult, title As String, msg As String, style As MsgBoxStyle
         Dim MultiACTXT As Boolean
-        Dim custPrefix As String
+        Dim missingHeader As String
 
         ' -- open the backup textfile
         If Not System.IO.File.Exists(strPath) Then
@@ -494,7 +494,7 @@ Err_Handler:
             line = mysr.ReadLine()
             If Left(line, 20) = "[elog text data file" Then GoTo TestHdr
         Loop
-        custPrefix = "eLog header"
+        missingHeader = "eLog header"
         GoTo TestHdrError
 
 TestHdr:
@@ -503,7 +503,7 @@ TestHdr:
             line = mysr.ReadLine()
             If line = "[eLog_Aircraft]" Then GoTo TestHdr2
         Loop
-        custPrefix = "eLog_Aircraft"
+        missingHeader = "eLog_Aircraft"
         GoTo TestHdrError
 
 TestHdr2:
@@ -513,7 +513,7 @@ TestHdr2:
             If line = "[eLog_Commanders]" Then GoTo TestHdr3
             acount += 1 ' -- count lines in Aircraft table
         Loop
-        custPrefix = "eLog_Commanders"
+        missingHeader = "eLog_Commanders"
         GoTo TestHdrError
 
 TestHdr3:
@@ -522,7 +522,7 @@ TestHdr3:
             If line = "[eLog_CoPilots]" Then GoTo TestHdr4
             bcount += 1 ' -- count lines in Commander table
         Loop
-        custPrefix = "eLog_CoPilots"
+        missingHeader = "eLog_CoPilots"
         GoTo TestHdrError
 
 TestHdr4:
@@ -531,7 +531,7 @@ TestHdr4:
             If line = "[eLog_BIF]" Then GoTo TestHdr5
             ccount += 1 ' -- count lines in Copilots table
         Loop
-        custPrefix = "eLog_BIF"
+        missingHeader = "eLog_BIF"
         GoTo TestHdrError
 
 TestHdr5:
@@ -540,7 +540,7 @@ TestHdr5:
             If line = "[eLog_Logtxt]" Then GoTo ContinueProcessing
             bifcount += 1 ' -- count lines in BIF table
         Loop
-        custPrefix = "eLog_Logtxt"
+        missingHeader = "eLog_Logtxt"
         GoTo TestHdrError
 
 ContinueProcessing:
@@ -561,8 +561,8 @@ ContinueProcessing:
 
             ' -- is this date after the appointed import date?
             If CDate(LogDateString) >= CDate(datImpDate) Then
-                If logdate = 0 Then
-                    logdate = GetString(line, 1) ' -- the log number of the first entry on or after the import date
+                If firstlogID = 0 Then
+                    firstlogID = GetString(line, 1) ' -- the log number of the first entry on or after the import date
                 End If
                 logcount += 1
             End If
@@ -571,7 +571,7 @@ ContinueProcessing:
             ' -- track the highest log ID
             If ct > maxlogsID Then maxlogsID = ct
         Loop
-        custPrefix = "[END]"
+        missingHeader = "[END]"
         GoTo TestHdrError
 
 ReadRows:
@@ -580,7 +580,7 @@ ReadRows:
         ' -- Create an array for the records of each table to be imported
         ReDim acrows(acount)
         ReDim comrows(bcount)
-        ReDim dbarows(ccount)
+        ReDim copilotrows(ccount)
         ReDim logrows(logcount)
         ReDim biflogrows(bifcount)
 
@@ -619,7 +619,7 @@ ReadRows:
         ccountrows = 1
         While ccountrows <> ccount + 1
             line = mysr.ReadLine
-            dbarows(ccountrows) = line
+            copilotrows(ccountrows) = line
             ccountrows += 1
         End While
 
@@ -644,17 +644,17 @@ ReadRows:
             Return False
         End If
 
-        rowcount = 0
+        startfound = 0
         ccountrows = 1
         While ccountrows <> logcount + 1
             line = mysr.ReadLine()
             logrows(ccountrows) = line
 
             ' -- test for correct start index
-            If logdate = CLng(GetString(line, 1)) Then
-                rowcount = 1
+            If firstlogID = CLng(GetString(line, 1)) Then
+                startfound = 1
             End If
-            If rowcount = 1 Then
+            If startfound = 1 Then
                 ccountrows += 1
             End If
 
@@ -711,9 +711,9 @@ ReadRows:
 
         For ccountrows = 1 To bcount
             line = comrows(ccountrows)
-            dba = GetString(line, 1)
+            commander = GetString(line, 1)
             tel2 = GetString(line, 2)
-            com = GetString(line, 3)
+            commandernotes = GetString(line, 3)
             arcI = GetString(line, 4)
             line = Nothing
 
@@ -723,9 +723,9 @@ ReadRows:
             Try
                 Dim cmdaddcommander As OleDb.OleDbCommand = New OleDb.OleDbCommand(strInsert, cn)
                 With cmdaddcommander.Parameters
-                    .AddWithValue("@name", If(dba, ""))
+                    .AddWithValue("@name", If(commander, ""))
                     .AddWithValue("@tel", If(tel2, ""))
-                    .AddWithValue("@notes", If(com, ""))
+                    .AddWithValue("@notes", If(commandernotes, ""))
                     .AddWithValue("@archive", arcI)
                 End With
                 numRecs = cmdaddcommander.ExecuteNonQuery()
@@ -736,10 +736,10 @@ ReadRows:
         Next
 
         For ccountrows = 1 To ccount
-            line = dbarows(ccountrows)
+            line = copilotrows(ccountrows)
             copilot = GetString(line, 1)
             tel = GetString(line, 2)
-            pilot = GetString(line, 3)
+            copilotnotes = GetString(line, 3)
             arcI = GetString(line, 4)
             line = Nothing
 
@@ -751,7 +751,7 @@ ReadRows:
                 With cmdaddcopilot.Parameters
                     .AddWithValue("@name", If(copilot, ""))
                     .AddWithValue("@tel", If(tel, ""))
-                    .AddWithValue("@notes", If(pilot, ""))
+                    .AddWithValue("@notes", If(copilotnotes, ""))
                     .AddWithValue("@archive", arcI)
                 End With
                 numRecs = cmdaddcopilot.ExecuteNonQuery()
@@ -767,7 +767,7 @@ ReadRows:
                 With cmdImpCopilot.Parameters
                     .AddWithValue("@name", If(copilot, ""))
                     .AddWithValue("@phone", If(tel, ""))
-                    .AddWithValue("@notes", If(pilot, ""))
+                    .AddWithValue("@notes", If(copilotnotes, ""))
                     .AddWithValue("@archive", arcI)
                 End With
                 numRecs = cmdImpCopilot.ExecuteNonQuery()
@@ -952,7 +952,7 @@ ReadRows:
 TestHdrError:
 
         mysr.Close()
-        MsgBox("The eLog.txt is incorrectly formatted.", MsgBoxStyle.Critical, " " & custPrefix & ":  error")
+        MsgBox("The eLog.txt is incorrectly formatted.", MsgBoxStyle.Critical, " " & missingHeader & ":  error")
         Return False
 
     End Function
@@ -960,7 +960,7 @@ TestHdrError:
     ' --- Read data into new eLogbook from the previous database.
     Public Function basImportPreviousMDB() As Boolean
 
-        Dim str(,) As Double, varday As Double, varnight As Double, rows As Integer
+        Dim dblDayNight(,) As Double, varday As Double, varnight As Double, rows As Integer
         Dim j As Integer
 
         On Error GoTo Err_Handler
@@ -1139,25 +1139,25 @@ TestHdrError:
 
         ' -- transpose performance data
         sql = "SELECT * FROM tblLogtxt1 ORDER BY tblLogtxt1.datDate,tblLogtxt1.ID"
-        Dim cmdAC As New OleDb.OleDbCommand(sql, cn)
+        Dim cmdLog As New OleDb.OleDbCommand(sql, cn)
 
-        rows = RowCount(cmdAC)
+        rows = RowCount(cmdLog)
 
-        ReDim str(rows, 1)
+        ReDim dblDayNight(rows, 1)
 
-        Dim dataReader As OleDb.OleDbDataReader = cmdAC.ExecuteReader()
+        Dim dataReader As OleDb.OleDbDataReader = cmdLog.ExecuteReader()
 
         Do While dataReader.Read()
             varday = Nzz(dataReader("p1_day_se")) + Nzz(dataReader("Dual_day_se")) + Nzz(dataReader("p1_day_me")) + Nzz(dataReader("p2_day_me")) + Nzz(dataReader("p3_day_me")) + Nzz(dataReader("dual_day_me"))
             varnight = Nzz(dataReader("p1_Night_se")) + Nzz(dataReader("Dual_Night_se")) + Nzz(dataReader("p1_Night_me")) + Nzz(dataReader("p2_Night_me")) + Nzz(dataReader("p3_Night_me")) + Nzz(dataReader("dual_Night_me"))
-            str(j, 0) = Math.Round(varday, 2)
-            str(j, 1) = Math.Round(varnight, 2)
+            dblDayNight(j, 0) = Math.Round(varday, 2)
+            dblDayNight(j, 1) = Math.Round(varnight, 2)
             j += 1
         Loop
 
         dataReader.Close()
 
-        cmdAC = Nothing : dataReader = Nothing
+        cmdLog = Nothing : dataReader = Nothing
 
         sql = "UPDATE tblLogtxt SET tblLogtxt.strCapacity = 'P1' WHERE tblLogtxt.strCapacity='Instructor';"
         sqlDB(sql)

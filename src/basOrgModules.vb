@@ -75,14 +75,14 @@ Module basOrgModules
     Public Function Mh(ByVal strInput As String) As Double
         Dim dblMin As Double
         Dim intHrs As Integer, intMin As Integer
-        Dim intHrsLen As Integer
+        Dim intLen As Integer
         Dim strMin As String
         Dim n As Integer
 
         If IsDBNull(strInput) Or IsNothing(strInput) Or strInput = "" Then Return (0)
 
         dblMin = 99
-        intHrsLen = Len(strInput)
+        intLen = Len(strInput)
 
         If Left(Right(strInput, 3), 1) = ":" Then
             n = 2
@@ -110,7 +110,7 @@ Module basOrgModules
 
         If n = 0 Then MsgBox("Format error") : Return (0)
 
-        intHrs = CStr(Left(strInput, intHrsLen - n - 1))
+        intHrs = CStr(Left(strInput, intLen - n - 1))
 
         intMin = CStr(Right(strInput, n))
 

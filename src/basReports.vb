@@ -240,18 +240,18 @@ Module basReports
         Rows = ds.Tables("tblReport_Logbook").Rows
 
         Dim strOwner, strLicense, strGrey As String
-        Dim decDec As String
+        Dim strDecimals As String
         Dim item As DataRow
 
         strOwner = strDlookup("strOwner", "tblAdmin")
         strLicense = strDlookup("strLicense", "tblAdmin")
         strGrey = strDlookup("blnGreyLines", "tblAdmin")
-        decDec = strDlookup("intDecimals", "tblAdmin")
+        strDecimals = strDlookup("intDecimals", "tblAdmin")
 
         For Each item In Rows
             item("strOwner") = strOwner & " : " & strLicense
             item("blnGreyLines") = strGrey
-            item("intDec") = decDec
+            item("intDec") = strDecimals
         Next
 
         'Turn off wait cursor

@@ -33,9 +33,9 @@ Public Class frmBIF
             DeleteRecord()
         ElseIf e.Button Is btnSave Then
             ' The type is captured first because UpdateDB clears the controls before it returns.
-            Dim strTail As String = txtType.Text
+            Dim strType As String = txtType.Text
             If UpdateDB() = True Then
-                MsgBox(strTail & " intial record updated", MsgBoxStyle.Information, "Succesful update")
+                MsgBox(strType & " intial record updated", MsgBoxStyle.Information, "Succesful update")
             Else
                 MsgBox("Initial record not updated", MsgBoxStyle.Critical, "Unsuccesful update")
             End If
@@ -421,17 +421,17 @@ Public Class frmBIF
             ' Tag; the row's index no longer matches once the list is sorted.
             q = Array.IndexOf(A, CInt(lstView.SelectedItems(0).Tag)) + 1
         End If
-        ' A is one slot longer than the row count, so U is n - 1. With n = 5, U = 4 and Last gives
-        ' q = 5, which reads A(4).
-        Dim U As Integer = UBound(A) - 1 'get upper index
+        ' A is one slot longer than the row count, so upper is n - 1. With n = 5, upper = 4 and Last
+        ' gives q = 5, which reads A(4).
+        Dim upper As Integer = UBound(A) - 1 'get upper index
 
         If strType = "First" Then q = 1
-        If strType = "Last" Then q = U + 1
+        If strType = "Last" Then q = upper + 1
 
         lblNavLocation.Text = q & " of " & n
 
         Dim oCmd As OleDb.OleDbCommand
-        Dim r As Integer
+        Dim intKey As Integer
         Dim strsql As String
         Dim intReg As Integer
         Dim oRd As OleDb.OleDbDataReader
@@ -439,11 +439,11 @@ Public Class frmBIF
 
         ' q is 1-based and A is 0-based, so position q reads A(q - 1). q = 0 would index A(-1), so
         ' every path above must leave q at least 1.
-        r = A(q - 1)
+        intKey = A(q - 1)
 
         ClearControls()
 
-        strsql = "SELECT tblBIF.intReg, * FROM tblBIF WHERE intReg  = " & r
+        strsql = "SELECT tblBIF.intReg, * FROM tblBIF WHERE intReg  = " & intKey
         oCmd = New OleDb.OleDbCommand(strsql, cn)
 
         Try
@@ -767,11 +767,11 @@ L1:
     ''' hidden txtReg.
     ''' </summary>
     Private Sub DeleteRecord()
-        Dim strTail As String = txtType.Text
+        Dim strType As String = txtType.Text
 
         sql = "DELETE  FROM tblBIF WHERE(intReg = " & CInt(txtReg.Text) & ")"
         ' The confirmation appears only when a row was removed. The list is rebuilt either way.
-        If sqlDB(sql) > 0 Then MsgBox(strTail & " initial entry deleted", MsgBoxStyle.Information, "Deleted")
+        If sqlDB(sql) > 0 Then MsgBox(strType & " initial entry deleted", MsgBoxStyle.Information, "Deleted")
 
         sql = "DELETE  FROM tblAircraft WHERE(strReg = " & CInt(txtReg.Text) & ")"
         bindBif()

@@ -348,10 +348,10 @@ L1:
     Public Function bindLog(ByVal sql As String) As Boolean
         Dim cmd As OleDbCommand
         Dim DBDateVal As Date
-        Dim DRateVal As String
+        Dim strDateVal As String
         Dim dtrLog As OleDbDataReader
         Dim lvi As New ListViewItem
-        Dim lviDR As New ListViewItem.ListViewSubItem
+        Dim lviReg As New ListViewItem.ListViewSubItem
         Dim lviRoute As New ListViewItem.ListViewSubItem
         Dim dblLogTime As Double
 
@@ -384,20 +384,20 @@ L1:
 
             Do While dtrLog.Read = True
                 DBDateVal = dtrLog("datDate")
-                DRateVal = DBDateVal.ToString("dd MMM yyyy")
-                lvi = New ListViewItem(DRateVal)
-                lviDR = New ListViewItem.ListViewSubItem
+                strDateVal = DBDateVal.ToString("dd MMM yyyy")
+                lvi = New ListViewItem(strDateVal)
+                lviReg = New ListViewItem.ListViewSubItem
 
                 lviRoute = New ListViewItem.ListViewSubItem
-                lviDR.Text = dtrLog("strRegistration")
+                lviReg.Text = dtrLog("strRegistration")
 
                 lviRoute.Text = dtrLog("strRoute")
-                lvi.SubItems.Add(lviDR)
+                lvi.SubItems.Add(lviReg)
                 lvi.SubItems.Add(lviRoute)
                 lstView.Items.Add(lvi)
 
                 lvi = Nothing
-                lviDR = Nothing
+                lviReg = Nothing
                 lviRoute = Nothing
 
                 ' IDs are stored in read order, the same order the list items were added,
@@ -461,7 +461,7 @@ L1:
     ''' </summary>
     Private Sub ChangeIndex(Optional ByVal strType As String = "None")
         NOCHECK = True
-        Dim SickMe As Integer
+        Dim upper As Integer
         Dim strReg As String
         Dim strCapacity As String
         Dim strCommander As String
@@ -498,12 +498,12 @@ L1:
         End If
 
         ' A is sized with ReDim A(n), which gives slots 0 to n, so UBound(A) - 1 is n - 1 and
-        ' "Last" lands on q = n. With 5 rows, UBound is 5, SickMe is 4, q becomes 5 and the ID
+        ' "Last" lands on q = n. With 5 rows, UBound is 5, upper is 4, q becomes 5 and the ID
         ' comes from A(4).
-        SickMe = UBound(A) - 1
+        upper = UBound(A) - 1
 
         If strType = "First" Then q = 1
-        If strType = "Last" Then q = SickMe + 1
+        If strType = "Last" Then q = upper + 1
 
         lblNavLocation.Text = q & " of " & n
 

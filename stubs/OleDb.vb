@@ -71,8 +71,8 @@ Namespace Global.System.Data.OleDb
                 links.Load(New SqliteCommand("SELECT Name, ForeignName, Database FROM MSysObjects WHERE Type = 6", Inner).ExecuteReader())
             End If
             For Each r As DataRow In links.Rows
-                Dim strName As String = "\b" & r("Name") & "\b"
-                If Not Regex.IsMatch(strSql, strName, RegexOptions.IgnoreCase) Then Continue For
+                Dim strPattern As String = "\b" & r("Name") & "\b"
+                If Not Regex.IsMatch(strSql, strPattern, RegexOptions.IgnoreCase) Then Continue For
                 Dim strFile As String = JetSql.FilePath(r("Database"))
                 If Not IO.File.Exists(strFile) Then Throw New OleDbException("Could not find file '" & r("Database") & "'.")
                 If Not Attached.ContainsKey(strFile) Then
@@ -81,7 +81,7 @@ Namespace Global.System.Data.OleDb
                     cmd.Parameters.AddWithValue("@file", strFile)
                     cmd.ExecuteNonQuery()
                 End If
-                strSql = Regex.Replace(strSql, strName, Attached(strFile) & "." & r("ForeignName"), RegexOptions.IgnoreCase)
+                strSql = Regex.Replace(strSql, strPattern, Attached(strFile) & "." & r("ForeignName"), RegexOptions.IgnoreCase)
             Next
             Return strSql
         End Function
