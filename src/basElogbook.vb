@@ -27,8 +27,8 @@ Module basElogbook
         ' Determine the location of database, first look next to the Elogbook6.exe 
         ' If this is not found, then look in the program directory    
 
-        If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath.ToString() & "\eLogbook61.mdb") Then
-            mdbName = System.Windows.Forms.Application.StartupPath.ToString() & "\eLogbook61.mdb"
+        If System.IO.File.Exists(System.Windows.Forms.Application.StartupPath & "\eLogbook61.mdb") Then
+            mdbName = System.Windows.Forms.Application.StartupPath & "\eLogbook61.mdb"
         ElseIf System.IO.File.Exists("C:\Program Files\eLogbook\eLogbook61.mdb") Then
             mdbName = "C:\Program Files\eLogbook\eLogbook61.mdb"
         Else
@@ -36,7 +36,7 @@ Module basElogbook
             Dim dlg As New OpenFileDialog
             dlg.Title = "Browse for eLogbook database"
             dlg.Filter = "eLogbook61.mdb|eLogbook61.mdb"
-            dlg.InitialDirectory = System.Windows.Forms.Application.StartupPath.ToString()
+            dlg.InitialDirectory = System.Windows.Forms.Application.StartupPath
             Dim dlgResponse As DialogResult
             dlgResponse = dlg.ShowDialog()
             mdbName = dlg.FileName

@@ -110,9 +110,9 @@ Module basOrgModules
 
         If n = 0 Then MsgBox("Format error") : Return (0)
 
-        intHrs = CStr(Left(strInput, intLen - n - 1))
+        intHrs = Left(strInput, intLen - n - 1)
 
-        intMin = CStr(Right(strInput, n))
+        intMin = Right(strInput, n)
 
 
         If intMin = 0 Then dblMin = 0

@@ -137,7 +137,7 @@ ErrorHandler:
             rst.Close()
             Exit Sub
         Else
-            MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "Bind CAA report error")
+            MsgBox(Err.Description & " : " & Err.Number, MsgBoxStyle.Critical, "Bind CAA report error")
         End If
         Resume ErrorExit
     End Sub
@@ -259,7 +259,7 @@ ErrorHandler:
 ExitClean:
         Exit Function
 ErrorHandler:
-        MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "SaveDataToTable")
+        MsgBox(Err.Description & " : " & Err.Number, MsgBoxStyle.Critical, "SaveDataToTable")
         fnSaveDataToTable = False
         Resume ExitClean
     End Function
@@ -1019,7 +1019,7 @@ ErrorHandler:
 ExitClean:
         Exit Function
 ErrorHandler:
-        MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "CAA License renewal")
+        MsgBox(Err.Description & " : " & Err.Number, MsgBoxStyle.Critical, "CAA License renewal")
         Resume ExitClean
     End Function
 
@@ -1228,7 +1228,7 @@ ErrorExit:
         Exit Sub
 
 ErrorHandler:
-        MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "Preview CAA license form")
+        MsgBox(Err.Description & " : " & Err.Number, MsgBoxStyle.Critical, "Preview CAA license form")
         Resume ErrorExit
     End Sub
 
@@ -1262,7 +1262,7 @@ ErrorExit:
         Exit Sub
 
 ErrorHandler:
-        MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "Print CAA license form")
+        MsgBox(Err.Description & " : " & Err.Number, MsgBoxStyle.Critical, "Print CAA license form")
         Resume ErrorExit
     End Sub
 
@@ -1335,7 +1335,7 @@ ErrorExit:
         Exit Function
 
 ErrorHandler:
-        MsgBox(Err.Description & " : " & CStr(Err.Number), MsgBoxStyle.Critical, "Format hours")
+        MsgBox(Err.Description & " : " & Err.Number, MsgBoxStyle.Critical, "Format hours")
         Resume ErrorExit
     End Function
 

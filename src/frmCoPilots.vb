@@ -96,7 +96,7 @@ Public Class frmCoPilots
             Exit Function
         End If
         'Set the label max number value
-        lblRecords.Text = CStr(RecCount) & " Records."
+        lblRecords.Text = RecCount & " Records."
         'Dimension our array 
         ReDim Arr(RecCount)
         Try
@@ -215,7 +215,7 @@ Public Class frmCoPilots
         If strType = "None" Then
             If lstView.SelectedIndices.Count = 0 Then NOCHECK = False : Exit Sub
             ' Selected indices are 0-based and intLoc is 1-based.
-            intLoc = CInt(lstView.SelectedIndices(0).ToString) + 1
+            intLoc = lstView.SelectedIndices(0) + 1
         End If
 
         'Get the array bounds
@@ -225,7 +225,7 @@ Public Class frmCoPilots
         ' Arr was dimensioned with RecCount + 1 slots. With RecCount = 5, UBound is 5, UBnd is 4,
         ' and Last gives intLoc 5, which reads Arr(4).
         If strType = "Last" Then intLoc = UBnd + 1
-        lblNavLocation.Text = CStr(intLoc) & " of " & CStr(RecCount)
+        lblNavLocation.Text = intLoc & " of " & RecCount
         'Get the name from the array
         Dim strName As String = Arr(intLoc - 1)
         Dim cmd As OleDbCommand

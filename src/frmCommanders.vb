@@ -217,10 +217,10 @@ Public Class frmCommanders
         If sOriginalName = "" Then
             sql = " INSERT INTO tblCommanders (strName, strTel, strNotes, blnArchive) VALUES ('" & _
                    sRecordName & "', '" & Replace(txtTel.Text, "'", "''") & "', '" & _
-            Replace(txtNotes.Text, "'", "''") & "', " & CStr(Archive) & ")"
+            Replace(txtNotes.Text, "'", "''") & "', " & Archive & ")"
         Else
             sql = "UPDATE tblCommanders SET strName = '" & sRecordName & "', strTel = '" & _
-            Replace(txtTel.Text, "'", "''") & "', strNotes = '" & Replace(txtNotes.Text, "'", "''") & "', blnArchive = " & CStr(Archive) & " WHERE (strName = '" & Replace(sOriginalName, "'", "''") & "')"
+            Replace(txtTel.Text, "'", "''") & "', strNotes = '" & Replace(txtNotes.Text, "'", "''") & "', blnArchive = " & Archive & " WHERE (strName = '" & Replace(sOriginalName, "'", "''") & "')"
         End If
 
         ' Returns False when no row was changed.
@@ -259,7 +259,7 @@ Public Class frmCommanders
                 Exit Sub
             End If
             'locate which item was clicked on
-            q = lstview.SelectedIndices(0).ToString
+            q = lstview.SelectedIndices(0)
             'array index starts at zero, postion in listview starts at 1
             q += 1
         End If

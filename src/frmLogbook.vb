@@ -494,7 +494,7 @@ L1:
             If lstView.SelectedIndices.Count = 0 Then NOCHECK = False : Exit Sub
             ' The list index is 0-based; adding 1 keeps q on the same 1-based scale as the
             ' navigation buttons.
-            q = CInt(lstView.SelectedIndices(0).ToString()) + 1
+            q = lstView.SelectedIndices(0) + 1
         End If
 
         ' A is sized with ReDim A(n), which gives slots 0 to n, so UBound(A) - 1 is n - 1 and
@@ -731,7 +731,7 @@ L1:
                                        & Str(dblSim) & ", " _
                             & Str(dblIFR) & ", " _
                                           & blnPending & ", '" _
-                           & Replace(txtNotes.Text, "'", "''") & "', '" & Replace(txtNavAids.Text, "'", "''") & "', '" & Replace(txtPlace.Text.ToString, "'", "''") & "'," _
+                           & Replace(txtNotes.Text, "'", "''") & "', '" & Replace(txtNavAids.Text, "'", "''") & "', '" & Replace(txtPlace.Text, "'", "''") & "'," _
                                  & Str(dblInstructor) & ", " _
                      & iInst & ", " _
                      & iDayLDg & ", " _
