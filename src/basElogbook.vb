@@ -37,8 +37,7 @@ Module basElogbook
             dlg.Title = "Browse for eLogbook database"
             dlg.Filter = "eLogbook61.mdb|eLogbook61.mdb"
             dlg.InitialDirectory = System.Windows.Forms.Application.StartupPath
-            Dim dlgResponse As DialogResult
-            dlgResponse = dlg.ShowDialog()
+            dlg.ShowDialog()
             mdbName = dlg.FileName
         End If
 
@@ -166,12 +165,9 @@ L2:     If Err.Number = 91 Then
 
         On Error GoTo L1
         Dim cmd As New OleDbCommand(sql, cn)
-        Dim intValue As Integer
 
         ' Returns the number of rows affected, or 0 when an error is reported.
-        intValue = cmd.ExecuteNonQuery
-
-        Return intValue
+        Return cmd.ExecuteNonQuery
 
 L0:     Exit Function
 ' Error 11 is reported as a duplicate entry; any other error shows its own description.
@@ -278,12 +274,9 @@ L1:     MsgBox(Err.Description)
 
         On Error GoTo L1
 
-        Dim strTemp As String
         ' Left and Right return the whole string when intChar exceeds its length. A negative count
         ' is reported and Nothing returned.
-        strTemp = Left(strString, intChar)
-
-        Return strTemp
+        Return Left(strString, intChar)
 
 L0:     Exit Function
 L1:     MsgBox(Err.Description)
@@ -295,11 +288,7 @@ L1:     MsgBox(Err.Description)
 
         On Error GoTo L1
 
-        Dim strTemp As String
-
-        strTemp = Right(strString, intChar)
-
-        Return strTemp
+        Return Right(strString, intChar)
 
 L0:     Exit Function
 
@@ -313,7 +302,6 @@ L1:     MsgBox(Err.Description)
         On Error GoTo L1
 
         Dim dblTime, dblBItime As Double
-        Dim strTime As String
         Dim cmd As OleDbCommand
         Dim intRowCount As Integer
         Dim sql As String
@@ -356,8 +344,7 @@ L1:     MsgBox(Err.Description)
 
         If blnNumber = False Then
             ' Number formatting follows the current culture.
-            strTime = "eLogbook - " & dblTime & " Hrs [" & intRowCount & " Entries]"
-            Return (strTime)
+            Return ("eLogbook - " & dblTime & " Hrs [" & intRowCount & " Entries]")
         End If
 
 L0:     Exit Function
@@ -604,7 +591,7 @@ L1: MsgBox(Err.Description, MsgBoxStyle.Critical, "Cleanup Zero's")
         sql = "SELECT * FROM " & strTable
         Dim da As New OleDbDataAdapter(sql, cn)
         Dim ds As New DataSet
-        Dim dt As New DataTable
+        Dim dt As DataTable
 
         da.Fill(ds, strTable)
         dt = ds.Tables(strTable)
@@ -629,8 +616,7 @@ L1: MsgBox(Err.Description, MsgBoxStyle.Critical, "Cleanup Zero's")
         ' Always at least one decimal: 0 gives "0.0", 5 gives "5.0", 12.25 stays "12.25". The value
         ' is written with "." whatever the culture, which is what the test looks for.
         If dblValue = 0 Then
-            strValue = "0.0"
-            Return strValue
+            Return "0.0"
         End If
 
         strValue = dblValue.ToString(Globalization.CultureInfo.InvariantCulture)
@@ -638,8 +624,7 @@ L1: MsgBox(Err.Description, MsgBoxStyle.Critical, "Cleanup Zero's")
         If strValue.IndexOf(".") > -1 Then
             Return strValue
         Else
-            strValue = strValue & ".0"
-            Return strValue
+            Return strValue & ".0"
         End If
 L0:     Exit Function
 L1:     MsgBox(Err.Description)

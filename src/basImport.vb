@@ -5,7 +5,6 @@ Imports eLogbook.basElogbook
 Module basImport
 
     Public Function DeleteAllData(ByVal strDate As String) As Boolean
-        Dim numRecs As Long
         Dim strSqlDate As String
 
         strSqlDate = CDate(strDate).ToString("yyyy-MM-dd")
@@ -15,7 +14,7 @@ Module basImport
         Try
             sql = "DELETE FROM  tblLogtxt WHERE (datDate >= #" & strSqlDate & "#)"
             cmddel = New OleDb.OleDbCommand(sql, cn)
-            numRecs = cmddel.ExecuteNonQuery()
+            cmddel.ExecuteNonQuery()
             cmddel = Nothing
         Catch
         End Try
@@ -23,7 +22,7 @@ Module basImport
         Dim cmdCoPilots As OleDb.OleDbCommand
         Try
             cmdCoPilots = New OleDb.OleDbCommand("DELETE * FROM tblCoPilots", cn)
-            numRecs = cmdCoPilots.ExecuteNonQuery()
+            cmdCoPilots.ExecuteNonQuery()
             cmdCoPilots = Nothing
         Catch
         End Try
@@ -31,7 +30,7 @@ Module basImport
         Dim cmdCommanders As OleDb.OleDbCommand
         Try
             cmdCommanders = New OleDb.OleDbCommand("DELETE * FROM tblCommanders", cn)
-            numRecs = cmdCommanders.ExecuteNonQuery()
+            cmdCommanders.ExecuteNonQuery()
             cmdCommanders = Nothing
         Catch
         End Try
@@ -39,7 +38,7 @@ Module basImport
         Dim cmdAc As OleDb.OleDbCommand
         Try
             cmdAc = New OleDb.OleDbCommand("DELETE * FROM tblAircraft", cn)
-            numRecs = cmdAc.ExecuteNonQuery()
+            cmdAc.ExecuteNonQuery()
             cmdAc = Nothing
         Catch
         End Try
@@ -47,7 +46,7 @@ Module basImport
         Dim cmdBIF As OleDb.OleDbCommand
         Try
             cmdBIF = New OleDb.OleDbCommand("DELETE * FROM tblBIF", cn)
-            numRecs = cmdBIF.ExecuteNonQuery()
+            cmdBIF.ExecuteNonQuery()
             cmdBIF = Nothing
         Catch
         End Try
@@ -462,9 +461,8 @@ Err_Handler:
         Dim BI_Simulator As Double, BI_IFR As Double, BI_Instructor As Double ' -- BIF table
         Dim BI_P2_day_SE As Double, BI_Picus_day_SE As Double, BI_P2_night_SE As Double, BI_Picus_night_SE As Double
         Dim BI_Picus_day_ME As Double, BI_Picus_night_ME As Double
-        Dim startfound As Integer, impdate As Date, regdate As String
-        Dim strInsert As String, strExist As String
-        Dim numRecs As Long
+        Dim startfound As Integer, impdate As Date
+        Dim strInsert As String
         Dim firstlogID As Long, logcount As Integer, maxlogsID As Long
         Dim mysr As StreamReader, line As String, LogDateString As String
         Dim acrows() As String, comrows() As String, copilotrows() As String, biflogrows() As String, logrows() As String
@@ -702,7 +700,7 @@ ReadRows:
                     .AddWithValue("@tailwheel", twI)
                     .AddWithValue("@archive", arcI)
                 End With
-                numRecs = cmdaddaircraft.ExecuteNonQuery()
+                cmdaddaircraft.ExecuteNonQuery()
                 cmdaddaircraft = Nothing
             Catch
             End Try
@@ -728,7 +726,7 @@ ReadRows:
                     .AddWithValue("@notes", If(commandernotes, ""))
                     .AddWithValue("@archive", arcI)
                 End With
-                numRecs = cmdaddcommander.ExecuteNonQuery()
+                cmdaddcommander.ExecuteNonQuery()
                 cmdaddcommander = Nothing
             Catch
             End Try
@@ -754,7 +752,7 @@ ReadRows:
                     .AddWithValue("@notes", If(copilotnotes, ""))
                     .AddWithValue("@archive", arcI)
                 End With
-                numRecs = cmdaddcopilot.ExecuteNonQuery()
+                cmdaddcopilot.ExecuteNonQuery()
                 cmdaddcopilot = Nothing
             Catch
             End Try
@@ -770,7 +768,7 @@ ReadRows:
                     .AddWithValue("@notes", If(copilotnotes, ""))
                     .AddWithValue("@archive", arcI)
                 End With
-                numRecs = cmdImpCopilot.ExecuteNonQuery()
+                cmdImpCopilot.ExecuteNonQuery()
                 cmdImpCopilot = Nothing
             Catch
             End Try
@@ -850,7 +848,7 @@ ReadRows:
                     .AddWithValue("@picusdayME", BI_Picus_day_ME)
                     .AddWithValue("@picusnightME", BI_Picus_night_ME)
                 End With
-                numRecs = cmdincBIF.ExecuteNonQuery()
+                cmdincBIF.ExecuteNonQuery()
                 cmdincBIF = Nothing
             Catch
             End Try
@@ -869,8 +867,7 @@ ReadRows:
             line = logrows(index)
             dr = ds.Tables("tblLogtxt").NewRow
 
-            regdate = CDate(GetString(line, 2)).ToString("dd MMM yyyy")
-            dr("datDate") = regdate
+            dr("datDate") = CDate(GetString(line, 2)).ToString("dd MMM yyyy")
 
             dr("strRegistration") = GetString(line, 3)
             dr("strCapacity") = GetString(line, 4)
@@ -922,7 +919,7 @@ ReadRows:
         cmdAdd = Nothing : dr = Nothing
 
         Try
-            strExist = cmdBuilder.GetInsertCommand().CommandText
+            cmdBuilder.GetInsertCommand()
             da.Update(ds, "tblLogtxt")
         Catch errorData As Exception
             MsgBox(errorData.Message)
@@ -1000,11 +997,9 @@ TestHdrError:
 
         If Not System.IO.File.Exists(path) Then
             Dim dlg As New OpenFileDialog()
-            Dim appdir As String
-            appdir = System.Windows.Forms.Application.StartupPath
             dlg.Title = "Browse for old eLogbook database file"
             dlg.Filter = "eLogbook.mdb|eLogbook.mdb"
-            dlg.InitialDirectory = appdir
+            dlg.InitialDirectory = System.Windows.Forms.Application.StartupPath
             dlg.ShowDialog()
             path = dlg.FileName
             If Len(path) = 0 Then Exit Function

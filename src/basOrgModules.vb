@@ -30,7 +30,6 @@ Module basOrgModules
 
         Dim intLen As Integer = Len(strValue)
         For n = 1 To intLen
-            Dim strKar As String = Mid(strValue, n, 1)
             If Mid(strValue, n, 1) = strSep Then
                 Return (strValue)
             End If
@@ -66,9 +65,7 @@ Module basOrgModules
             strMin = "0" & strMin
         End If
 
-        Dim strValue As String = strHrs & ":" & strMin
-
-        Return (strValue)
+        Return (strHrs & ":" & strMin)
     End Function
 
     'Convert string to numeric.
@@ -76,7 +73,6 @@ Module basOrgModules
         Dim dblMin As Double
         Dim intHrs As Integer, intMin As Integer
         Dim intLen As Integer
-        Dim strMin As String
         Dim n As Integer
 
         If IsDBNull(strInput) Or IsNothing(strInput) Or strInput = "" Then Return (0)
@@ -133,9 +129,7 @@ Module basOrgModules
             dblMin = Math.Round(intMin / 60, 2)
         End If
 
-        Dim dblValue As Double = intHrs + dblMin
-
-        Return (dblValue)
+        Return (intHrs + dblMin)
 
     End Function
     Public Function TheCode(ByVal lngUnique As Long, ByVal lngCode As Long, ByVal intSerial As Integer) As Boolean

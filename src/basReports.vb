@@ -222,11 +222,7 @@ Module basReports
         Dim ds As DataSet
         ds = New DataSet
 
-        Dim dt1 As New DataTable
-
         da.Fill(ds, "tblReport_Logbook")
-
-        dt1 = ds.Tables("tblReport_Logbook")
 
         Dim Rows As DataRowCollection
 
@@ -351,11 +347,7 @@ Err_Handler:
         Dim ds As DataSet
         ds = New DataSet
 
-        Dim dt1 As New DataTable
-
         da.Fill(ds, "tblPeriod")
-
-        dt1 = ds.Tables("tblPeriod")
 
         Dim Rows As DataRowCollection
 
@@ -366,7 +358,6 @@ Err_Handler:
         ' The year of strStart chooses the path. 1926 gives a career summary, with dates taken
         ' from the data and tblBIF hours added. Any other year gives a period summary with the
         ' dates as passed in and no tblBIF hours. Year() must be able to read strStart as a date.
-        intYear = Year(strStart)
         intYear = Year(strStart)
         If intYear = 1926 Then
             strTitle = "Career summary"
@@ -572,7 +563,6 @@ Err_Handler:
 
 
             Dim dt2 As DataTable
-            dt2 = New DataTable
             ' The rows are sorted through a copy, because the original is cleared before ImportRow
             ' re-adds them in order. Rows still points at this table's collection, so the owner
             ' loop below fills in the imported rows.
@@ -771,7 +761,7 @@ Err_Handler:
     ''' table.
     ''' </summary>
     Function SortTable(ByRef mytable As DataTable, ByVal column As String) As DataTable
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim rowArray(), row As DataRow
 
         dt = mytable.Copy()

@@ -113,7 +113,6 @@ Public Class frmBIF
         Dim lvw As New ListViewItem
         Dim strType As String
         Dim lvwsub As New ListViewItem.ListViewSubItem
-        Dim lvwsub2 As New ListViewItem.ListViewSubItem
         Dim oCmd As OleDb.OleDbCommand
         Dim oRd As OleDb.OleDbDataReader
         Dim k As Integer
@@ -188,7 +187,6 @@ Public Class frmBIF
         If txtType.Text = Nothing Then
             Return False
         End If
-        Dim strType As String
         Dim dblBI_P1_Day_SE As Double
         Dim dblBI_P1_Night_SE As Double
         Dim dblBI_Dual_Day_SE As Double
@@ -433,9 +431,7 @@ Public Class frmBIF
         Dim oCmd As OleDb.OleDbCommand
         Dim intKey As Integer
         Dim strsql As String
-        Dim intReg As Integer
         Dim oRd As OleDb.OleDbDataReader
-        Dim strDate As String
 
         ' q is 1-based and A is 0-based, so position q reads A(q - 1). q = 0 would index A(-1), so
         ' every path above must leave q at least 1.
@@ -452,11 +448,8 @@ Public Class frmBIF
             ' The result of Read is not checked. A missing row makes the first Item call raise,
             ' and the catch below handles it.
             oRd.Read()
-            strDate = CDate((oRd.Item("datDate"))).ToString(("dd MMM yyyy"))
-
-            txtDate.Text = strDate
-            intReg = CInt(oRd.Item("intReg"))
-            txtReg.Text = intReg
+            txtDate.Text = CDate((oRd.Item("datDate"))).ToString(("dd MMM yyyy"))
+            txtReg.Text = CInt(oRd.Item("intReg"))
             txtType.Text = oRd.Item("strType")
             cmbEngine.Text = oRd.Item("strEngine")
 

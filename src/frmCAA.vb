@@ -160,8 +160,6 @@ ErrorHandler:
         Dim blnInvalidDate As Boolean
 
         Dim strID As String
-        Dim strName As String
-        Dim strLicense As String
         Dim strGender As String
         Dim strNationality As String
         Dim strPostal As String
@@ -205,8 +203,6 @@ ErrorHandler:
         strTel = txtTel.Text
         datBorn = CDate(datBirth.Text)
 
-        strName = txtName.Text
-        strLicense = txtLicense.Text
         strInstructGrade = txtInstructGrade.Text
         datApply = CDate(datApplication.Text)
         datTested = CDate(datTest.Text)
@@ -847,7 +843,6 @@ ErrorHandler:
 
         'Create new dataset
         dbset = New DataSet
-        DT = New DataTable
 
         dbset.Tables.Add("tblCAA")
         DT = dbset.Tables("tblCAA")
@@ -1052,10 +1047,6 @@ ErrorHandler:
         ' lstView.Clear removes the columns as well as the items, so both columns are added again
         ' on every call.
         lstView.Clear()
-
-
-        Item = New ListViewItem
-        colItem = New ListViewItem.ListViewSubItem
 
         lstView.Columns.Add("Description", 90, HorizontalAlignment.Left)
         lstView.Columns.Add("Hours", 85, HorizontalAlignment.Left)
@@ -1286,7 +1277,6 @@ ErrorHandler:
 
     Private Sub txtID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtID.TextChanged
         Dim strDate As String
-        Dim d As Date
         Dim strID As String
 
         If Len(txtID.Text) < 6 Then Exit Sub
@@ -1299,9 +1289,8 @@ ErrorHandler:
         strDate = Strings.Right(strID, 2) & " " & Mid(strID, 3, 2) & " 19" & Strings.Left(strID, 2)
         If Not IsDate(strDate) Then Exit Sub
 
-        d = CDate(strDate)
         ' Setting Cal3 raises Cal3_ValueChanged, which writes the date of birth box.
-        Cal3.Value = d
+        Cal3.Value = CDate(strDate)
     End Sub
 
     ''' <summary>

@@ -5,8 +5,6 @@ Partial Public Class frmLogbook
     Inherits System.Windows.Forms.Form
 
     Private WithEvents m_picker As DateTimePicker
-    Private WithEvents m_picker1 As DateTimePicker
-    Private WithEvents m_picker2 As DateTimePicker
     ''' <summary>
     ''' IDs of the rows currently in lstView, in display order; rebuilt by every bindLog call
     ''' that finds rows.
@@ -116,20 +114,16 @@ Partial Public Class frmLogbook
     End Sub
 
     Private Sub frmLogbook_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim dteToday As Date
-        dteToday = Today
-
         m_picker = New DateTimePicker
         m_picker.Location = labelPlaceHolder.Location
         m_picker.Size = labelPlaceHolder.Size
         m_picker.Format = DateTimePickerFormat.Short
-        m_picker.Value = dteToday
+        m_picker.Value = Today
         ' The picker is created in code and placed where the placeholder label sits, with the
         ' same parent and size. The label is then removed so only the picker shows there.
         labelPlaceHolder.Parent.Controls.Add(m_picker)
         labelPlaceHolder.Parent.Controls.Remove(labelPlaceHolder)
         m_picker.BackColor = System.Drawing.Color.LightSteelBlue
-        txtDate.Text = m_picker.Value.ToString("dd MMM yyyy")
         txtDate.Text = m_picker.Value.ToString("dd MMM yyyy")
 
         PopulateCombos(True)
@@ -175,7 +169,6 @@ Partial Public Class frmLogbook
         Dim cmd As OleDbCommand
 
         If blnCarryDate Then
-            sql = Nothing
             sql = "SELECT Max(tblLogtxt.datDate) AS MaxOfdatDate  FROM(tblLogtxt) ORDER BY Max(tblLogtxt.datDate)"
             cmd = New OleDbCommand(sql, cn)
             ' An empty log has no latest date (Null), so today stays.
@@ -243,7 +236,6 @@ L1:
     Private Function PreviousRte(ByVal prvRte As String) As String
         Dim I As Integer
         Dim strChr As String
-        Dim strNewRoute As String
         Dim intLen As Integer
 
         intLen = Len(prvRte)
@@ -255,9 +247,7 @@ L1:
             If Microsoft.VisualBasic.Left(strChr, 1) = ":" Then I = intLen
         Next
         ' Drops the leading separator character; a route without one is kept whole.
-        strNewRoute = Mid(strChr, IIf(InStr("- :", Microsoft.VisualBasic.Left(strChr, 1)) > 0, 2, 1))
-
-        Return strNewRoute
+        Return Mid(strChr, IIf(InStr("- :", Microsoft.VisualBasic.Left(strChr, 1)) > 0, 2, 1))
     End Function
 
     ''' <summary>
@@ -463,9 +453,6 @@ L1:
         NOCHECK = True
         Dim upper As Integer
         Dim strReg As String
-        Dim strCapacity As String
-        Dim strCommander As String
-        Dim dteNow As Date
         Dim dblInstruct As Double
         Dim iDayLDg As Integer
         Dim dblSim As Double
@@ -524,7 +511,6 @@ L1:
             If Not IsDBNull(dtrLoglist("ID")) Then
                 txtID.Text = dtrLoglist("ID")
             End If
-            dteNow = dtrLoglist("datDate")
             m_picker.Value = dtrLoglist("datDate")
             txtDate.Text = m_picker.Value.ToString("dd MMM yyyy")
             strReg = dtrLoglist("strRegistration")
@@ -534,11 +520,9 @@ L1:
             ' stored values are loaded.
             NOCHECK = True
             cmbReg.Text = strReg
-            strCommander = Trim(dtrLoglist("strCommander"))
-            cmbCommander.Text = strCommander
+            cmbCommander.Text = Trim(dtrLoglist("strCommander"))
 
-            strCapacity = Trim(dtrLoglist("strCapacity"))
-            cmbCapacity.Text = strCapacity
+            cmbCapacity.Text = Trim(dtrLoglist("strCapacity"))
             NOCHECK = False
             If Not IsDBNull(dtrLoglist("strCoPilot")) Then
                 cmbCoP.Text = dtrLoglist("strCoPilot")
@@ -649,8 +633,6 @@ L1:
         Dim strDate As String
         Dim strSingleMulti As String
         Dim strRegn As String
-        Dim strCommander As String
-        Dim strCoPilot As String
         Dim strCapacity As String
         Dim dblIFR As Double
         Dim dblSim As Double
@@ -658,7 +640,6 @@ L1:
         Dim iDayLDg As Integer
         Dim iNightLdg As Integer
         Dim iInst As Integer
-        Dim cmd As OleDbCommand
         Dim blnPending As Integer
 
         ' The date goes into the SQL text as #dd MMM yyyy#, with the month written as a name.
@@ -821,13 +802,10 @@ L1:
     ''' the date 30 days back.
     ''' </summary>
     Private Function SumDate() As String
-        Dim dteMinus As DateInterval
-
-        dteMinus = DateInterval.Day
         Dim intDays As Integer
         Dim cmd As New OleDbCommand("SELECT intSumDays FROM tblAdmin", cn)
         intDays = -CInt(cmd.ExecuteScalar().ToString)
-        Return DateAdd(dteMinus, intDays, Today).ToString("dd MMM yyyy")
+        Return DateAdd(DateInterval.Day, intDays, Today).ToString("dd MMM yyyy")
 
     End Function
 

@@ -28,9 +28,8 @@ Public Class frmSetup
         If startuptext = "Form" Then optForm.Checked = True
         If startuptext = "Grid" Then optGrid.Checked = True
         If startuptext = "Query" Then optQuery.Checked = True
-        ' Comparing with Nothing compares with 0 here, so a zero-length startup value selects
-        ' Blank.
-        If Len(startuptext) = Nothing Then optBlank.Checked = True
+        ' A zero-length startup value selects Blank.
+        If Len(startuptext) = 0 Then optBlank.Checked = True
         'Decide the autodate feature
         autodate = strDlookup("blnCarryDate", "tblAdmin", Nothing)
         If autodate = True Then

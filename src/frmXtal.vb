@@ -3,8 +3,6 @@
 ''' partial of this class.
 ''' </summary>
 Public Class frmXtal
-    Private intZoom As Integer = 1
-
     Public Sub New()
         InitializeComponent()
     End Sub
