@@ -5,7 +5,6 @@ Imports System.Data.OleDb
 
 Module basElogbook
 
-    ' Set version number here
     Public cn As New Data.OleDb.OleDbConnection
     ''' <summary>
     ''' Scratch SQL shared by most helpers, each of which overwrites it; do not rely on its value
@@ -13,6 +12,7 @@ Module basElogbook
     ''' </summary>
     Public sql As String
     Public mdbName As String
+    ' Set version number here
     Public strVersion As String = "61.96 (22/08)"
     Public strAcftReg As String = String.Empty
 

@@ -1,5 +1,4 @@
 Imports System.Data.OleDb
-Imports eLogbook.DateTimePickerControl
 
 Partial Public Class frmLogbook
     Inherits System.Windows.Forms.Form

@@ -4,7 +4,7 @@ Public Class ReportsTests
 
     ''' <summary>
     ''' The owner, two C172 landplanes and an R22 helicopter. Aircraft and entries go in with plain
-    ''' SQL: the forms that enter them are not in this build.
+    ''' SQL.
     ''' </summary>
     Private Shared Sub Fleet()
         StartProgram()
