@@ -102,8 +102,7 @@ Public Class frmBIF
         Me.txtBI_Picus_Night.Text = Nothing
         Me.lblTotal.Text = Nothing
         ' These lines must stay last. Clearing the boxes above fires their change handlers, which
-        ' can enable Save when NOCHECK is False. Buttons 0, 1 and 2 are New, Delete and Save, in
-        ' the order they were added to the toolbar.
+        ' can enable Save when NOCHECK is False.
         btnAddNew.Enabled = False
         btnDeleteRecord.Enabled = False
         btnSave.Enabled = False

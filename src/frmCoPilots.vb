@@ -140,8 +140,8 @@ Public Class frmCoPilots
         txtNotes.Text = Nothing
         txtOrgName.Text = Nothing
         chkArchive.Checked = False
-        ' Buttons 0, 1 and 2 are New, Delete and Save. They are disabled after the fields are
-        ' cleared, because clearing fires the TextChanged handlers that enable Save.
+        ' New, Delete and Save are disabled after the fields are cleared, because clearing fires
+        ' the TextChanged handlers that enable Save.
         btnAddNew.Enabled = False
         btnDeleteRecord.Enabled = False
         btnSave.Enabled = False
